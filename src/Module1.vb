@@ -1,0 +1,940 @@
+Imports System.IO
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Imaging
+Imports System.Runtime.InteropServices
+Imports Microsoft.Win32
+
+Partial Module Module1
+    Public Const INVALID_HANDLE_VALUE As Integer = -1
+    Public Const MAX_PATH As Int16 = 256
+    Public Const GENERIC_READ As Integer = &H80000000
+    Public Const GENERIC_WRITE As Integer = &H40000000
+    Public Const FILE_SHARE_READ As Integer = &H1
+    Public Const FILE_SHARE_WRITE As Integer = &H2
+    Public Const FILE_MAP_COPY As Integer = &H1
+    Public Const FILE_MAP_WRITE As Integer = &H2
+    Public Const FILE_MAP_READ As Integer = &H4
+    Public Const FILE_MAP_ALL_ACCESS As Integer = &HF001F
+    Public Const CREATE_NEW As Integer = 1
+    Public Const CREATE_ALWAYS As Integer = 2
+    Public Const OPEN_EXISTING As Integer = 3
+    Public Const OPEN_ALWAYS As Integer = 4
+    Public Const TRUNCATE_EXSTING As Integer = 5
+    Public Const FILE_ATTRIBUTE_ARCHIVE As Integer = &H20
+    Public Const FILE_ATTRIBUTE_HIDDEN As Integer = &H2
+    Public Const FILE_ATTRIBUTE_NORMAL As Integer = &H80
+    Public Const FILE_ATTRIBUTE_OFFLINE As Integer = &H1000
+    Public Const FILE_ATTRIBUTE_READONLY As Integer = &H1
+    Public Const FILE_ATTRIBUTE_SYSTEM As Integer = &H4
+    Public Const FILE_ATTRIBUTE_TEMPORARY As Integer = &H100
+    Public Const FILE_ATTRIBUTE_COMPRESSED As Int16 = &H800
+    Public Const FILE_ATTRIBUTE_DIRECTORY As Int16 = &H10
+    Public Const FILE_FLAG_WRITE_THROUGH As Integer = &H80000000
+    Public Const FILE_FLAG_OVERLAPPED As Integer = &H40000000
+    Public Const FILE_FLAG_NO_BUFFERING As Integer = &H20000000
+    Public Const FILE_FLAG_RANDOM_ACCESS As Integer = &H10000000
+    Public Const FILE_FLAG_SEQUENTIAL_SCAN As Integer = &H8000000
+    Public Const FILE_FLAG_DELETE_ON As Integer = &H4000000
+    Public Const FILE_FLAG_POSIX_SEMANTICS As Integer = &H1000000
+    Public Const FILE_FLAG_OPEN_REPARSE_POINT As Integer = &H200000
+    Public Const FILE_FLAG_OPEN_NO_ As Integer = &H100000
+    Public Const PAGE_READONLY As Integer = 2
+    Public Const PAGE_READWRITE As Integer = 4
+    Public Const PAGE_WRITECOPY As Integer = 8
+    Public Const SEC_COMMIT As Integer = &H8000000
+    Public Const SEC_IMAGE As Integer = &H1000000
+    Public Const SEC_NOCACHE As Integer = &H10000000
+    Public Const SEC_RESERVE As Integer = &H4000000
+    Public Declare Function FindFirstFile Lib "kernel32" Alias "FindFirstFileA" _
+     (ByVal FileName As String, ByRef FindFileData As WIN32_FIND_DATA) As Integer
+    Public Declare Function FindNextFile Lib "kernel32" Alias "FindNextFileA" _
+    (ByVal hFindFile As Integer, ByRef FindFileData As WIN32_FIND_DATA) As Integer
+    Public Declare Function FindClose Lib "kernel32" (ByVal hFindFile As Integer) As Integer
+    Public Declare Function CreateFile Lib "kernel32" Alias "CreateFileA" (ByVal FileName As String,
+      ByVal desiredAccess As Integer,
+      ByVal ShareMode As Integer,
+      ByVal SecurityAtributes As Integer,
+      ByVal CreateDisposition As Integer,
+      ByVal FlagsAndAttributes As Integer,
+      ByVal TemplateFile As Integer) As Integer
+    Public Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" _
+  (ByVal hFile As Integer,
+   ByVal FileMapingAttributes As Integer,
+   ByVal Protect As Integer,
+   ByVal MaximumSizeHight As Integer,
+   ByVal MaximumSizeLow As Integer,
+   ByVal _Name As String) As Integer
+    Public Declare Function MapViewOfFile Lib "kernel32" _
+    (ByVal hFileMappingObject As Integer,
+     ByVal DesiredAccess As Integer,
+     ByVal FileOffsetHigh As Integer,
+     ByVal FileOffsetLow As Integer,
+     ByVal NumberOfBytesToMap As Integer) As IntPtr
+    Public Declare Function UnmapViewOfFile Lib "kernel32" (ByVal BaseAddress As IntPtr) As Integer
+    Public Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
+    Public Function _GetColor() As Color
+
+        Dim _Clr As Color = Color.Empty
+        Try
+            Dim _pos As Point = Cursor.Position
+            Dim _hwnd As IntPtr = GetForegroundWindow()
+            ' This parses as (_hwnd = IntPtr.Zero) = False, so the block runs only for a non-zero
+            ' window handle.
+            If _hwnd = IntPtr.Zero = False Then
+                Dim _hdc As IntPtr = GetWindowDC(_hwnd)
+                Dim rc As New RECT
+                GetWindowRect(_hwnd, rc)
+                Dim w As Integer = rc.right - rc.left
+                Dim h As Integer = rc.bottom - rc.top
+                Dim x As Integer = rc.left
+                Dim y As Integer = rc.top
+                Dim _WinBMP As Bitmap = New Bitmap(w, h)
+                Using _g As Graphics = Graphics.FromImage(_WinBMP)
+                    Dim _dc As IntPtr = _g.GetHdc()
+                    BitBlt(_dc, 0, 0, _WinBMP.Width, _WinBMP.Height, _hdc, 0, 0, SRCCOPY)
+                    _g.ReleaseHdc(_dc)
+                    _Clr = _WinBMP.GetPixel(_pos.X - x, _pos.Y - y)
+                End Using
+                ReleaseDC(_hwnd, _hdc)
+            End If
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+        Return _Clr
+
+    End Function
+    '------------------------------------------------------
+    'NativeAPI
+    Public Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
+    Public Declare Function FrameRgn Lib "gdi32" (ByVal hDC As IntPtr, ByVal hrgn As IntPtr, ByVal hbr As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer) As Integer
+    Public Declare Function CreateSolidBrush Lib "gdi32" (ByVal crColor As Integer) As IntPtr
+    Public Declare Function CombineRgn Lib "gdi32" (ByVal hrgnDest As IntPtr, ByVal hrgnSrc1 As IntPtr, ByVal hrgnSrc2 As IntPtr, ByVal fnCombineMode As Integer) As Integer
+    Public Declare Function CreateRectRgn Lib "gdi32" (ByVal nLeftRect As Integer, ByVal nTopRect As Integer, ByVal nRightRect As Integer, ByVal nBottomRect As Integer) As IntPtr
+    Public Declare Function CreateRectRgn Lib "gdi32" (ByVal hDC As IntPtr, ByVal nLeftRect As Integer, ByVal nTopRect As Integer, ByVal nRightRect As Integer, ByVal nBottomRect As Integer) As IntPtr
+    Public Declare Function CreateCompatibleDC Lib "gdi32" (ByVal hdc As IntPtr) As IntPtr
+    Public Declare Function CreateCompatibleBitmap Lib "gdi32" (ByVal hdc As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer) As IntPtr
+    Public Declare Function SelectObject Lib "gdi32" (ByVal hdc As IntPtr, ByVal hObject As IntPtr) As IntPtr
+    Public Declare Function SetBkColor Lib "gdi32" (ByVal hdc As IntPtr, ByVal crColor As Integer) As UInt32
+    Public Declare Function DeleteDC Lib "gdi32" (ByVal hdc As IntPtr) As Boolean
+    Public Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Integer
+    Public Declare Function GetDC Lib "user32" (ByVal hwnd As IntPtr) As IntPtr
+    Public Declare Function ReleaseDC Lib "user32" (ByVal hwnd As IntPtr, ByVal hdc As IntPtr) As IntPtr
+    Public Const SRCCOPY As Integer = &HCC0020
+    Public Const SRCAND As Integer = &H8800C6
+    Public Const SRCPAINT As Integer = &HEE0086
+    Public Const RGN_DIFF As Integer = 4
+    Public Enum WallpaperLocation
+        Center = 0
+        Fill = 1
+        Stretch = 2
+    End Enum
+    Public Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" _
+      (ByVal uAction As Integer, ByVal uParam As Integer, _
+       <MarshalAs(UnmanagedType.LPStr)> ByVal lpvParam As String, ByVal fuWinIni As Integer) As Integer
+    Public Const SPI_SETDESKWALLPAPER As Integer = 20
+    Public Const SPIF_UPDATEINIFILE As Integer = 1
+    Public Const SPIF_SENDWININICHANGE As Integer = 2
+    Public Declare Function GetForegroundWindow Lib "user32.dll" () As IntPtr
+    Public Declare Function GetWindowDC Lib "user32.dll" (ByVal hwnd As IntPtr) As IntPtr
+    Public Declare Function GetWindowRect Lib "user32.dll" (ByVal hwnd As IntPtr, ByRef lpRect As RECT) As Integer
+    Public Structure RECT ' ウィンドウの矩形を受け取る構造体
+        Dim left As Integer
+        Dim top As Integer
+        Dim right As Integer
+        Dim bottom As Integer
+    End Structure
+    Public Structure SECURITY_ATTRIBUTES
+        Dim nLength As Integer
+        Dim lpSecurityDescriptor As Integer
+        Dim bInheritHandle As Integer
+    End Structure
+    Public Structure FILETIME
+        Dim dwLowDateTime As Integer
+        Dim dwHighDateTime As Integer
+    End Structure
+    Public Structure WIN32_FIND_DATA
+        Dim dwFileAttributes As Integer
+        Dim ftCreationTime As FILETIME
+        Dim ftLastAccessTime As FILETIME
+        Dim ftLastWriteTime As FILETIME
+        Dim nFileSizeHigh As Integer
+        Dim nFIleSizeLow As Integer
+        Dim dwReserved0 As Integer
+        Dim dwReserved1 As Integer
+        <VBFixedString(MAX_PATH), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=MAX_PATH)> Public cFileName As String
+        <VBFixedString(14), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=14)> Public cAlternate As String
+    End Structure
+
+    Public Structure SHFILEINFO
+        Dim hIcon As IntPtr ' : the handle to the icon that represents the file
+        Dim iIcon As Integer ' : the index of the icon image within the system image list
+        Dim dwAttributes As Integer ' : Retrieves the specified value into the SFGAO structure. 
+        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=260)> Public szDisplayName As String '; // Display name (or path name) of the file
+        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=80)> Public szTypeName As String ' // Type name of the file
+    End Structure
+
+    Public Const SHGFI_SMALLICON As Integer = &H1
+    Public Const SHGFI_LARGEICON As Integer = &H0
+    Public Const SHGFI_DISPLAYNAME As Integer = &H200
+    Public Const SHGFI_ICON As Integer = &H100
+    Public Const SHGFI_TYPENAME As Integer = &H400
+    Public Const SHGFI_OPENICON As Integer = &H2
+    '-----------------------------------------------------------------------------------
+    Public Const R As Single = 0.298912F
+    Public Const G As Single = 0.586611F
+    Public Const B As Single = 0.114478F
+    '-----------------------------------------------------------------------------------
+    Public _FormMain As New FormMain
+    Public _SchPath(0) As String
+    Public _SPIExtList(0) As String
+
+    Public _SPI As OzSPI.OzSpi
+    Public _CurDir As String
+    Public _Ext As String
+
+    Public Delegate Sub _Dlg()
+    Public Delegate Sub _DlgInt(ByVal _Val As Integer)
+    Public Delegate Sub _DlgStr(ByVal _Txt As String)
+    Public Delegate Sub _DlgStrStr(ByVal _Txt1 As String, ByVal _Txt2 As String)
+    Public Delegate Sub _DlgCtrl(ByVal _Ctrl As Control, ByVal _Value As String)
+    Public Delegate Sub _DlgIntStr(ByVal _Tgt As Integer, ByVal _Txt As String)
+    Public Delegate Sub _DlgPB(ByVal _PB As OzPB, ByVal _Src As Bitmap)
+
+    Public _StrUp As String
+    Public _RqStr As String
+    Public _File1 As String
+    Public _File2 As String
+    Public _File4 As String
+    Public _Tgt As Integer
+    Public _RqCmbiType As Integer
+    Public _RqEdgW As Integer
+    Public _RqFntSiz As Integer
+    Public _RqDrawType As Integer
+    Public _RqFontIdx As Integer
+    Public _RqOutW As Integer
+    Public _RqOutH As Integer
+    Public _RqOutFmt As Integer
+    Public _RqGrad As Integer
+    Public _RqAli As Integer
+    Public _RqWrtQty As Integer
+    Public _FileTgt As Integer
+    Public _SrcIdx1 As Integer
+    Public _ColIdx1 As Integer
+    Public _ClpIdx1 As Integer
+    Public _Dia1 As Integer
+    Public _RotIdx1 As Integer
+    Public _RotDeg1 As Integer
+    Public _RotClp1 As Integer
+    Public _SrcIdx2 As Integer
+    Public _ColIdx2 As Integer
+    Public _ClpIdx2 As Integer
+    Public _Dia2 As Integer
+    Public _RotIdx2 As Integer
+    Public _RotDeg2 As Integer
+    Public _RotClp2 As Integer
+    Public _Opa1 As Integer
+    Public _Zm1 As Integer
+    Public _Opa2 As Integer
+    Public _Zm2 As Integer
+    Public _Opa3 As Integer
+    Public _Zm3 As Integer
+    Public _RotDegT As Integer
+
+    Public _RqAsp1 As Boolean
+    Public _RqAsp2 As Boolean
+    Public _RqBold As Boolean
+    Public _RqShadow As Boolean
+    Public _RqVirt As Boolean
+    Public _RqIta As Boolean
+    Public _RqBox As Boolean
+    Public _RqBack As Boolean
+    Public _StrDrag As Boolean
+    Public _IniDone As Boolean
+    Public _InCodeSet As Boolean
+    Public _InCodePB As Boolean
+    Public _InCodeUD As Boolean
+    Public _InCodeTC As Boolean
+    Public _InCodeBGW As Boolean
+    Public _TextStart As Boolean
+    Public _DBG As Boolean
+    Public _Dummy As Boolean
+    '------------------------------------------
+    Public _NoWkSet As Boolean
+    Public _NoWkTB As Boolean
+    Public _NoWkCB As Boolean
+    Public _NoWkLV As Boolean
+    Public _NoWkTC As Boolean
+    Public _NoWkUD As Boolean
+    Public _NoWkFile As Boolean
+    '------------------------------------------
+    Public _BMP As Bitmap
+    Public _OutBMP As Bitmap
+    Public _Cur As Bitmap
+    Public _ClipBMP As Bitmap
+    Public _ScrnBMP As Bitmap
+    Public _RotBMP As Bitmap
+    Public _TxtBMP As Bitmap
+    Public _RotTxtBMP As Bitmap
+    Public _MesBMP As Bitmap
+    Public _hBMP As IntPtr
+    '------------------------------------------
+    Public _TrimBnd1 As Rectangle
+    Public _TrimBnd2 As Rectangle
+    Public _FormBnd As Rectangle
+    Public _MrgLoc1 As Point
+    Public _MrgLoc2 As Point
+    Public _MrgLoc3 As Point
+    '------------------------------------------
+    Public _RqOutBackCol As Color
+    Public _RqBoxCol As Color
+    Public _RqFntCol1 As Color
+    Public _RqFntCol2 As Color
+    Public _RqEdgCol As Color
+    Public _RqStrBakCol As Color
+    Public _RqFont As Font
+    '------------------------------------------
+    Public _BMPEx As New BitmapEx
+    Public _ListPoly1 As New List(Of PointF())
+    Public _ListPoly2 As New List(Of PointF())
+    Public _ListPolySize1 As New List(Of Size)
+    Public _ListPolySize2 As New List(Of Size)
+    Public _ListRgn1 As New List(Of Region)
+    Public _ListRgn2 As New List(Of Region)
+    Public _ListRgnSize1 As New List(Of Size)
+    Public _ListRgnSize2 As New List(Of Size)
+    Public _ListBMP As New List(Of Bitmap)
+    Public _ListFont As New List(Of FontFamily)
+    Public _ExtList() As String = {".jpg",
+                                   ".jpeg",
+                                   ".bmp",
+                                   ".png",
+                                   ".gif"}
+    Public _SPIEnb As Boolean
+    Public Function _GetCtrl(ByVal _CtrlName As String) As Control
+
+        Dim _Ctrl As Control = Nothing
+        Try
+            ' Searches nested containers as well and returns the first match, or Nothing when no
+            ' control has that name.
+            Dim _Ctrls() As Control = _FormMain.Controls.Find(_CtrlName, True)
+            If _Ctrls.Length > 0 Then
+                _Ctrl = _Ctrls(0)
+            End If
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+        Return _Ctrl
+
+    End Function
+    Public Sub _RemoveWallpaper()
+
+        Try
+            ' A null-character path clears the wallpaper. Adding the two flags gives the same
+            ' value as Or (1 + 2 = 3) because they are distinct bits.
+            SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, vbNullChar, SPIF_UPDATEINIFILE + SPIF_SENDWININICHANGE)
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _Fix()
+
+        Try
+            ' The name has one-second resolution, so two fixes within the same second write to the
+            ' same file. Putting the path into _TB_File1 makes the merged result the new first
+            ' source.
+            Dim _OutFileFullName As String = _StrUp & "\Temp\" &
+                Now.ToString("yyyyMMddHHmmss") & ".bmp"
+            _OutBMP.Save(_OutFileFullName, Imaging.ImageFormat.Bmp)
+            _FormMain._TB_File1.Text = _OutFileFullName
+
+            _FormMain._StsMsg.Text = "確定しました"
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _WrtIni()
+
+        Try
+            ' Settings are written in code page 932 and the file is overwritten each time, one
+            ' key=value per line with blank lines between groups.
+            Using _sw As New StreamWriter(_StrUp & "\WelmeLio.txt", False, System.Text.Encoding.GetEncoding(932))
+                _sw.WriteLine("FormBounds=" & _FormBnd.X.ToString & "," & _FormBnd.Y.ToString & "," & _FormBnd.Width.ToString & "," & _FormBnd.Height.ToString)
+                _sw.WriteLine("")
+                '-----------------------------------------------------------------------------------
+                _sw.WriteLine("SourceType1=" & _FileAtr1._SrcType.ToString)
+                _sw.WriteLine("SourceFile1=" & _FileAtr1._FileName)
+                _sw.WriteLine("ColorType1=" & _FileAtr1._ColType.ToString)
+                _sw.WriteLine("UseTransColor1=" & _FileAtr1._UseTransCol.ToString)
+                ' Colours are stored as signed ARGB integers, so opaque white is written as -1.
+                _sw.WriteLine("TransColor1=" & _FileAtr1._TrnsCol.ToArgb.ToString)
+                _sw.WriteLine("UseGrayScale1=" & _FileAtr1._UseGrySclCol.ToString)
+                _sw.WriteLine("GrayScaleColor1=" & _FileAtr1._GrySclCol.ToArgb.ToString)
+                _sw.WriteLine("UseMonoColor1=" & _FileAtr1._UseMonoCol.ToString)
+                _sw.WriteLine("MonoColor1=" & _FileAtr1._MonoCol.ToArgb.ToString)
+                _sw.WriteLine("UseBlankColor1=" & _FileAtr1._UseBlnkCol.ToString)
+                _sw.WriteLine("BlankColor1=" & _FileAtr1._BlnkCol.ToArgb.ToString)
+                _sw.WriteLine("TrimType1=" & _FileAtr1._TrimType.ToString)
+                _sw.WriteLine("TrimBounds1=" & _FileAtr1._ClipRect.X.ToString & "," & _FileAtr1._ClipRect.Y.ToString & "," & _FileAtr1._ClipRect.Width.ToString & "," & _FileAtr1._ClipRect.Height.ToString)
+                _sw.WriteLine("InternalDia1=" & _FileAtr1._InDia.ToString)
+                _sw.WriteLine("RotationType1=" & _FileAtr1._RotType.ToString)
+                _sw.WriteLine("RotationDeg1=" & _FileAtr1._RotDeg.ToString)
+                _sw.WriteLine("RotationClipDeg1=" & _FileAtr1._RotClipDeg.ToString)
+                _sw.WriteLine("KeepAspect1=" & _FileAtr1._KeepAsp.ToString)
+                _sw.WriteLine("Opacity1=" & _FileAtr1._Opa.ToString)
+                _sw.WriteLine("Zoom1=" & _FileAtr1._Zoom.ToString)
+                _sw.WriteLine("MergeLoc1=" & _FileAtr1._MrgLoc.X.ToString & "," & _FileAtr1._MrgLoc.Y.ToString)
+                _sw.WriteLine("")
+                '-----------------------------------------------------------------------------------
+                _sw.WriteLine("SourceType2=" & _FileAtr2._SrcType.ToString)
+                _sw.WriteLine("SourceFile2=" & _FileAtr2._FileName)
+                _sw.WriteLine("ColorType2=" & _FileAtr2._ColType.ToString)
+                _sw.WriteLine("UseTransColor2=" & _FileAtr2._UseTransCol.ToString)
+                _sw.WriteLine("TransColor2=" & _FileAtr2._TrnsCol.ToArgb.ToString)
+                _sw.WriteLine("UseGrayScale2=" & _FileAtr2._UseGrySclCol.ToString)
+                _sw.WriteLine("GrayScaleColor2=" & _FileAtr2._GrySclCol.ToArgb.ToString)
+                _sw.WriteLine("UseMonoColor2=" & _FileAtr2._UseMonoCol.ToString)
+                _sw.WriteLine("MonoColor2=" & _FileAtr2._MonoCol.ToArgb.ToString)
+                _sw.WriteLine("UseBlankColor2=" & _FileAtr2._UseBlnkCol.ToString)
+                _sw.WriteLine("BlankColor2=" & _FileAtr2._BlnkCol.ToArgb.ToString)
+                _sw.WriteLine("TrimType2=" & _FileAtr2._TrimType.ToString)
+                _sw.WriteLine("TrimBounds2=" & _FileAtr2._ClipRect.X.ToString & "," & _FileAtr2._ClipRect.Y.ToString & "," & _FileAtr2._ClipRect.Width.ToString & "," & _FileAtr2._ClipRect.Height.ToString)
+                _sw.WriteLine("InternalDia2=" & _FileAtr2._InDia.ToString)
+                _sw.WriteLine("RotationType2=" & _FileAtr2._RotType.ToString)
+                _sw.WriteLine("RotationDeg2=" & _FileAtr2._RotDeg.ToString)
+                _sw.WriteLine("RotationClipDeg2=" & _FileAtr2._RotClipDeg.ToString)
+                _sw.WriteLine("KeepAspect2=" & _FileAtr2._KeepAsp.ToString)
+                _sw.WriteLine("Opacity2=" & _FileAtr2._Opa.ToString)
+                _sw.WriteLine("Zoom2=" & _FileAtr2._Zoom.ToString)
+                _sw.WriteLine("MergeLoc2=" & _FileAtr2._MrgLoc.X.ToString & "," & _FileAtr2._MrgLoc.Y.ToString)
+                _sw.WriteLine("")
+                '-----------------------------------------------------------------------------------
+                _sw.WriteLine("DrawType=" & _RqDrawType.ToString)
+                _sw.WriteLine("BoxColor=" & _RqBoxCol.ToArgb.ToString)
+                _sw.WriteLine("FontColor1=" & _RqFntCol1.ToArgb.ToString)
+                _sw.WriteLine("FontColor2=" & _RqFntCol2.ToArgb.ToString)
+                _sw.WriteLine("EdgeColor=" & _RqEdgCol.ToArgb.ToString)
+                _sw.WriteLine("TextBackColor=" & _RqStrBakCol.ToArgb.ToString)
+                _sw.WriteLine("EdgeWidth=" & _RqEdgW.ToString)
+                _sw.WriteLine("FontSize=" & _RqFntSiz.ToString)
+                _sw.WriteLine("TextRotationDeg=" & _RotDegT.ToString)
+                _sw.WriteLine("Font=" & _RqFontIdx.ToString)
+                _sw.WriteLine("Bold=" & _RqBold.ToString)
+                _sw.WriteLine("Shadow=" & _RqShadow.ToString)
+                _sw.WriteLine("Virtical=" & _RqVirt.ToString)
+                _sw.WriteLine("Italic=" & _RqIta.ToString)
+                _sw.WriteLine("Box=" & _RqBox.ToString)
+                _sw.WriteLine("Back=" & _RqBack.ToString)
+                _sw.WriteLine("Gradation=" & _RqGrad.ToString)
+                _sw.WriteLine("Align=" & _RqAli.ToString)
+                _sw.WriteLine("OpacityText=" & _Opa3.ToString)
+                _sw.WriteLine("Zoom3=" & _Zm3.ToString)
+                _sw.WriteLine("MergeLoc3=" & _MrgLoc3.X.ToString & "," & _MrgLoc3.Y.ToString)
+                _sw.WriteLine("")
+                '-----------------------------------------------------------------------------------
+                _sw.WriteLine("OutFile=" & _File4)
+                _sw.WriteLine("OutputType=" & _RqOutFmt.ToString)
+                _sw.WriteLine("CombineType=" & _RqCmbiType.ToString)
+                _sw.WriteLine("OutWidth=" & _RqOutW.ToString)
+                _sw.WriteLine("OutHeight=" & _RqOutH.ToString)
+                _sw.WriteLine("Quality=" & _RqWrtQty.ToString)
+                _sw.WriteLine("BackColor=" & _RqOutBackCol.ToArgb.ToString)
+                _sw.WriteLine("")
+                '-----------------------------------------------------------------------------------
+                _sw.WriteLine("WriteText=")
+                _sw.WriteLine(_RqStr)
+            End Using
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _PolyIni()
+
+        Try
+            _MakePoly(0)
+            _MakeRgn(0)
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _SetImg(ByVal _Tgt As Integer, ByVal _SrcFile As String)
+
+        Dim _SrcBMP As Bitmap = Nothing
+        Dim _ColBMP As Bitmap = Nothing
+        Try
+            Dim _RotClipBMP As Bitmap = Nothing
+            Dim _StrcFile As New _StrcFileAtr
+            Dim _PB As OzPB = Nothing
+            ' Returns while a set is already running or any no-work flag is raised, and does so
+            ' before the guard is taken. This keeps the nested event handlers from starting the
+            ' pipeline again.
+            If _FormMain Is Nothing = True OrElse
+                _InCodeSet = True OrElse
+                _NoWkTB = True OrElse
+                _NoWkCB = True OrElse
+                _NoWkLV = True OrElse
+                _NoWkTC = True OrElse
+                _NoWkUD = True OrElse
+                _NoWkFile = True Then
+                Exit Sub
+            End If
+            ' Set only after the guard checks pass. The Finally block clears it again on every
+            ' path, including the Exit Sub returns inside the Try.
+            _InCodeSet = True
+            With _FormMain
+                Select Case _Tgt
+                    Case 1
+                        If ._PB1 Is Nothing = True Then
+                            Exit Sub
+                        Else
+                            _PB = ._PB1
+                        End If
+                    Case 2
+                        If ._PB2 Is Nothing = True Then
+                            Exit Sub
+                        Else
+                            _PB = ._PB2
+                        End If
+                    Case 3
+                        If ._PB3 Is Nothing = True Then
+                            Exit Sub
+                        Else
+                            _PB = ._PB3
+                        End If
+                End Select
+
+                ' The previous working bitmap is disposed before it is replaced, and the new one
+                ' is sized to the target picture box.
+                If _BMP Is Nothing = False Then
+                    _BMP.Dispose()
+                End If
+                Dim w As Integer = _PB.Width
+                Dim h As Integer = _PB.Height
+                _BMP = New Bitmap(w, h)
+                ' Target 3 has no source picture, so it skips the image pipeline and goes straight
+                ' to the merge.
+                If _Tgt < 3 Then
+                    _SrcBMP = _GetSrc(_BMP, _SrcFile, _Tgt)
+                    If _SrcBMP Is Nothing = True Then
+                        Exit Sub
+                    Else
+                        If _Tgt = 1 Then
+                            _StrcFile = _FileAtr1
+                        ElseIf _Tgt = 2 Then
+                            _StrcFile = _FileAtr2
+                        End If
+                    End If
+                    ' Order matters: colour change, then base rotation, then clip rotation, each
+                    ' working on the previous result. Any stage returning Nothing stops the set
+                    ' without merging.
+                    _ColBMP = _ColChg(_Tgt, _StrcFile, _SrcBMP)
+                    If _ColBMP Is Nothing = True Then
+                        Exit Sub
+                    End If
+                    _RotBMP = _BaseRot(_Tgt, _StrcFile, _ColBMP)
+                    If _RotBMP Is Nothing = True Then
+                        Exit Sub
+                    End If
+                    _RotClipBMP = _ClipRot(_Tgt, _StrcFile, _RotBMP)
+                    If _RotClipBMP Is Nothing = True Then
+                        Exit Sub
+                    End If
+                    ' When trimming is on, the clipped image is kept for the merge. The clip
+                    ' outline is drawn onto the rotated preview at the top-left of _RotClipRect.
+                    If _StrcFile._TrimType > 0 Then
+                        Dim _NewPen As New Pen(Color.Red, 3)
+                        _StrcFile._ClipImg = _RotClipBMP
+                        If _StrcFile._ClipLineImg Is Nothing = False Then
+                            Using _dg As Graphics = Graphics.FromImage(_RotBMP)
+                                _dg.DrawImage(_StrcFile._ClipLineImg, New Point(_StrcFile._RotClipRect.X, _StrcFile._RotClipRect.Y))
+                            End Using
+                        End If
+                    End If
+                    _PB.OzSrcBitmap = _RotBMP
+                    If _StrcFile._TrimType > 0 AndAlso
+                            _InCodePB = False Then
+                        _PB.OzSelectedRectangle = _StrcFile._ClipRect
+                    End If
+                    _PB.Invalidate()
+                End If
+                ' _StrcFile is a copy of the structure, so the clip image set on it reaches
+                ' _FileAtr1 or _FileAtr2 only through this write-back. Any earlier Exit Sub skips
+                ' both this write-back and the merge.
+                If _Tgt = 1 Then
+                    _FileAtr1 = _StrcFile
+                ElseIf _Tgt = 2 Then
+                    _FileAtr2 = _StrcFile
+                End If
+            End With
+            Call _MrgBMP()
+        Catch ex As Exception
+            _LogOut(ex)
+        Finally
+            _SrcBMP = Nothing
+            _ColBMP = Nothing
+            _InCodeSet = False
+        End Try
+
+    End Sub
+    <System.STAThread()> _
+    Public Sub Main()
+
+        Try
+            Dim ttl As String = "BelvaraMergePicture Ver " + System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString()
+            ttl = ttl.Substring(0, ttl.Length - 2)
+            _FormMain.Text = ttl
+            _StrUp = Application.StartupPath
+            Try
+                'SPI初期化
+                _SPI = New OzSPI.OzSpi("\spi")
+                ' Set before the supported types are read. If reading them throws, the Catch
+                ' clears the flag again and the built-in list stays as it is.
+                _SPIEnb = True
+                _SPIExtList = _SPI.CorrespondingType
+                For Each _Typ As String In _SPIExtList
+                    ' Only extensions not already in the list are appended, each growing the array
+                    ' by one. Array.IndexOf compares strings case-sensitively, so ".JPG" would be
+                    ' added next to ".jpg".
+                    If Array.IndexOf(_ExtList, _Typ) = -1 Then
+                        ReDim Preserve _ExtList(_ExtList.Length)
+                        _ExtList(_ExtList.Length - 1) = _Typ
+                    End If
+                Next
+            Catch ex As Exception
+                _SPIEnb = False
+            End Try
+
+            If Directory.Exists(_StrUp & "\Temp") = False Then
+                Directory.CreateDirectory(_StrUp & "\Temp")
+            End If
+            If Directory.Exists(_StrUp & "\Work") = False Then
+                Directory.CreateDirectory(_StrUp & "\Work")
+            End If
+            If Directory.Exists(_StrUp & "\SPI") = False Then
+                Directory.CreateDirectory(_StrUp & "\SPI")
+            End If
+            If Directory.Exists(_StrUp & "\Mask") = False Then
+                Directory.CreateDirectory(_StrUp & "\Mask")
+            End If
+            ' Leftover capture files are moved from Temp to Work only when Work has no file of
+            ' that name, so an existing work file is never overwritten. The same rule applies to
+            ' the three moves below.
+            If File.Exists(_StrUp & "\Temp\Screen1.bmp") = True AndAlso
+                File.Exists(_StrUp & "\Work\Screen1.bmp") = False Then
+                File.Move(_StrUp & "\Temp\Screen1.bmp", _StrUp & "\Work\Screen1.bmp")
+            End If
+            If File.Exists(_StrUp & "\Temp\Screen2.bmp") = True AndAlso
+                File.Exists(_StrUp & "\Work\Screen2.bmp") = False Then
+                File.Move(_StrUp & "\Temp\Screen2.bmp", _StrUp & "\Work\Screen2.bmp")
+            End If
+            If File.Exists(_StrUp & "\Temp\ClipBoard1.bmp") = True AndAlso
+                File.Exists(_StrUp & "\Work\ClipBoard1.bmp") = False Then
+                File.Move(_StrUp & "\Temp\ClipBoard1.bmp", _StrUp & "\Work\ClipBoard1.bmp")
+            End If
+            If File.Exists(_StrUp & "\Temp\ClipBoard2.bmp") = True AndAlso
+                File.Exists(_StrUp & "\Work\ClipBoard2.bmp") = False Then
+                File.Move(_StrUp & "\Temp\ClipBoard2.bmp", _StrUp & "\Work\ClipBoard2.bmp")
+            End If
+            _Tgt = 1
+            ' The working area excludes the taskbar. This size fixes both the screen capture and
+            ' the target size used for the wallpaper.
+            Dim _srcW As Integer = Screen.GetWorkingArea(_FormMain).Width
+            Dim _srcH As Integer = Screen.GetWorkingArea(_FormMain).Height
+            _ScrnBMP = New Bitmap(_srcW, _srcH)
+            Dim _myAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
+            ' The resource name is the root namespace followed by the file name. Renaming either
+            ' one makes the stream Nothing and the Bitmap constructor fail.
+            _Cur = New Bitmap(_myAssembly.GetManifestResourceStream("WelmeLio.Cur.png"))
+            _Cur.MakeTransparent()
+
+            Application.Run(_FormMain)
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _GetScrn(ByVal _Tgt As Integer)
+
+        Try
+            Using _g As Graphics = Graphics.FromImage(_ScrnBMP)
+                _g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                ' GetDC with a zero handle returns the whole-screen device context. The copy
+                ' starts at screen origin 0,0.
+                Dim _SrcDc As IntPtr = GetDC(IntPtr.Zero)
+                Dim _dst As IntPtr = _g.GetHdc()
+                BitBlt(_dst, 0, 0, _ScrnBMP.Width, _ScrnBMP.Height, _SrcDc, 0, 0, SRCCOPY)
+                _g.ReleaseHdc(_dst)
+                ReleaseDC(System.IntPtr.Zero, _SrcDc)
+                DeleteObject(_SrcDc)
+                Dim _MousePos As Point = Cursor.Position
+                ' BitBlt does not capture the mouse pointer, so the cursor image is drawn at the
+                ' cursor's screen position, using the same origin as the copy.
+                _g.DrawImage(_Cur, _MousePos)
+            End Using
+            ' Only targets 1 and 2 are saved. Any other target captures into _ScrnBMP and discards
+            ' the result.
+            If _Tgt = 1 Then
+                _ScrnBMP.Save(_StrUp & "\Work\Screen1.bmp", Imaging.ImageFormat.Bmp)
+            ElseIf _Tgt = 2 Then
+                _ScrnBMP.Save(_StrUp & "\Work\Screen2.bmp", Imaging.ImageFormat.Bmp)
+            End If
+            _ScrnBMP.Dispose()
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Function _DrwRot(ByVal _SrcBMP As Bitmap, ByVal _Tgt As Integer, ByRef _FA As _StrcFileAtr) As Bitmap
+
+        Dim _DstBMP As Bitmap = Nothing
+        Try
+            Dim _Right As Integer = -1
+            Dim _Left As Integer = -1
+            Dim _Bottom As Integer = -1
+            Dim _Top As Integer = -1
+            Dim _BD As BitmapData = _BMPEx._BeginAccess(_SrcBMP)
+            ' Do ... Loop wraps the nested For loops only so that Exit Do can leave both at once
+            ' on the first hit. The trailing Exit Do ends the scan when nothing is found. The next
+            ' three blocks use the same pattern.
+            Do
+                For y As Integer = 0 To _BD.Height - 1
+                    For x As Integer = 0 To _BD.Width - 1
+                        ' HSL brightness is 0 only when red, green and blue are all 0, whatever
+                        ' the alpha. Black pixels, transparent or not, therefore count as empty
+                        ' background.
+                        If _BMPEx._GetPixelEx(_BD, x, y).GetBrightness <> 0 Then
+                            _Top = y
+                            Exit Do
+                        End If
+                    Next
+                Next
+                Exit Do
+            Loop
+            Do
+                For y As Integer = _BD.Height - 1 To 0 Step -1
+                    For x As Integer = 0 To _BD.Width - 1
+                        If _BMPEx._GetPixelEx(_BD, x, y).GetBrightness <> 0 Then
+                            _Bottom = y
+                            Exit Do
+                        End If
+                    Next
+                Next
+                Exit Do
+            Loop
+            Do
+                For x As Integer = 0 To _BD.Width - 1
+                    For y As Integer = 0 To _BD.Height - 1
+                        If _BMPEx._GetPixelEx(_BD, x, y).GetBrightness <> 0 Then
+                            _Left = x
+                            Exit Do
+                        End If
+                    Next
+                Next
+                Exit Do
+            Loop
+            Do
+                For x As Integer = _BD.Width - 2 To 0 Step -1
+                    For y As Integer = 0 To _BD.Height - 1
+                        If _BMPEx._GetPixelEx(_BD, x, y).GetBrightness <> 0 Then
+                            _Right = x
+                            Exit Do
+                        End If
+                    Next
+                Next
+                Exit Do
+            Loop
+            _BMPEx._EndAccess(_SrcBMP, _BD)
+            ' If no pixel is lit, every bound stays -1, so _W and _H are 0. New Bitmap(0, 0) then
+            ' throws, the exception is logged and Nothing is returned.
+            Dim _W As Integer = _Right - _Left
+            Dim _H As Integer = _Bottom - _Top
+            _DstBMP = New Bitmap(_W, _H)
+            Using _g As Graphics = Graphics.FromImage(_DstBMP)
+                _g.Clear(Color.Transparent)
+                _g.DrawImage(_SrcBMP, New Rectangle(0, 0, _W, _H), New Rectangle(_Left, _Top, _W, _H), GraphicsUnit.Pixel)
+            End Using
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+        Return _DstBMP
+
+    End Function
+    Public Sub _LogOut(ByVal _OutEx As Exception)
+
+        Debug.WriteLine(_OutEx.ToString)
+        ' The log is opened without append, so only the most recent exception is kept. The
+        ' relative name resolves against the current working directory, not the startup folder.
+        Dim _sw As New StreamWriter("Err.log", False, System.Text.Encoding.GetEncoding(932))
+        _sw.WriteLine(Now.ToString)
+        _sw.WriteLine(_OutEx.ToString)
+        _sw.Close()
+
+    End Sub
+    ''' <summary>
+    ''' This is a value type. Assigning it copies every field, but the Bitmap, GraphicsPath and
+    ''' Region fields in both copies still refer to the same objects.
+    ''' </summary>
+    Public Structure _StrcFileAtr
+        Public _SrcType As Integer
+        Public _OrgBMP As Bitmap
+        Public _FileName As String
+        Public _OrgSize As Size
+        Public _ColType As Integer
+        Public _UseTransCol As Boolean
+        Public _UseGrySclCol As Boolean
+        Public _UseMonoCol As Boolean
+        Public _UseBlnkCol As Boolean
+        Public _TrnsCol As Color
+        Public _GrySclCol As Color
+        Public _MonoCol As Color
+        Public _BlnkCol As Color
+        Public _RotType As Integer
+        Public _RotDeg As Integer
+        Public _TrimType As Integer
+        Public _ClipRect As Rectangle
+        Public _RotClipRect As Rectangle
+        Public _ClipImg As Bitmap
+        Public _ClipLineImg As Bitmap
+        Public _InDia As Integer
+        Public _RotClipDeg As Integer
+        Public _ClipPoly() As PointF
+        Public _ClipGP As GraphicsPath
+        Public _ClipRgn As Region
+        Public _KeepAsp As Boolean
+        Public _MrgLoc As Point
+        Public _Zoom As Integer
+        Public _Opa As Integer
+    End Structure
+    Public _FileAtr1 As New _StrcFileAtr
+    Public _FileAtr2 As New _StrcFileAtr
+
+    ''' <summary>
+    ''' GDI+ multiplies the colour as a row vector, so row 0 is how much input red goes into each
+    ''' output channel. Every output channel gets the same weighted sum, which turns the image grey.
+    ''' Alpha passes through unchanged.
+    ''' </summary>
+    Public _ME()() As Single = _
+        New Single()() _
+            { _
+               New Single() { _
+                             R, _
+                             R, _
+                             R, _
+                             0, _
+                             0}, _
+               New Single() { _
+                             G, _
+                             G, _
+                             G, _
+                             0, _
+                             0}, _
+               New Single() { _
+                             B, _
+                             B, _
+                             B, _
+                             0, _
+                             0}, _
+               New Single() { _
+                             0, _
+                             0, _
+                             0, _
+                             1, _
+                             0}, _
+               New Single() { _
+                             0, _
+                             0, _
+                             0, _
+                             0, _
+                             1}}
+    Public _CM As New ColorMatrix(_ME)
+    Public _IA As New ImageAttributes
+
+    Public _Q_PB As New Queue(Of Integer)
+    Public _LockObj1 As New Object
+    Public _LockObj2 As New Object
+    Public Sub _Wrt()
+        Try
+            Dim _FamilyNames As Microsoft.Win32.RegistryKey
+            ' Output index mapping: 0 JPEG with quality, 1 BMP, 2 GIF, 3 PNG, 4 clipboard, 5
+            ' desktop wallpaper. Any other index does nothing.
+            If _FormMain._CbBx_OutFmt.SelectedIndex = 0 Then
+                Dim _encParams As New EncoderParameters(1)
+                ' The quality comes from the up-down control and is converted to Int32, because
+                ' the JPEG encoder expects a 32-bit quality parameter.
+                _encParams.Param(0) = New EncoderParameter(System.Drawing.Imaging.Encoder.Quality, _
+            Convert.ToInt32(_FormMain._UD_WrtQty.Value)) 'quality=[0-100] 100 is the best
+                Dim _Codecs As ImageCodecInfo() = ImageCodecInfo.GetImageEncoders
+                Dim _Code As ImageCodecInfo
+                Dim _Codec As ImageCodecInfo
+                ' Saves with the first encoder whose MIME type is JPEG, then leaves the loop.
+                For Each _Code In _Codecs
+                    If _Code.MimeType = "image/jpeg" Then
+                        _Codec = _Code
+                        _OutBMP.Save(_FormMain._TB_File4.Text, _Codec, _encParams)
+                        Exit For
+                    End If
+                Next
+            ElseIf _FormMain._CbBx_OutFmt.SelectedIndex = 1 Then
+                _OutBMP.Save(_FormMain._TB_File4.Text, System.Drawing.Imaging.ImageFormat.Bmp)
+            ElseIf _FormMain._CbBx_OutFmt.SelectedIndex = 2 Then
+                _OutBMP.Save(_FormMain._TB_File4.Text, System.Drawing.Imaging.ImageFormat.Gif)
+            ElseIf _FormMain._CbBx_OutFmt.SelectedIndex = 3 Then
+                _OutBMP.Save(_FormMain._TB_File4.Text, System.Drawing.Imaging.ImageFormat.Png)
+            ElseIf _FormMain._CbBx_OutFmt.SelectedIndex = 4 Then
+                ' Passing True keeps the image on the clipboard after the program exits.
+                Clipboard.SetDataObject(_OutBMP, True)
+                _FormMain._StsMsg.Text = "クリップボードに出力しました"
+                Exit Sub
+            ElseIf _FormMain._CbBx_OutFmt.SelectedIndex = 5 Then
+                Dim _Src_WIDTH As Integer = _ScrnBMP.Width
+                Dim _Src_HEIGHT As Integer = _ScrnBMP.Height
+                Dim _OutSIZE As New Size(_Src_WIDTH, _Src_HEIGHT)
+                ' Fits the output inside the captured screen size and keeps its aspect ratio. For
+                ' example, a 1000x500 output on a 1920x1080 area has a ratio of 2 > 1.78, so it
+                ' becomes 1920x960.
+                If _OutBMP.Width / _OutBMP.Height > _Src_WIDTH / _Src_HEIGHT Then
+                    _OutSIZE.Height = CInt(_OutBMP.Height * _Src_WIDTH / _OutBMP.Width)
+                Else
+                    _OutSIZE.Width = CInt(_OutBMP.Width * _Src_HEIGHT / _OutBMP.Height)
+                End If
+                ' The scaled copy takes the output's resolution while drawing, then is saved at 96
+                ' dpi.
+                Using _Big As New Bitmap(_OutSIZE.Width, _OutSIZE.Height)
+                    _Big.SetResolution(_OutBMP.HorizontalResolution, _OutBMP.VerticalResolution)
+                    Using _BigGraph As Graphics = Graphics.FromImage(_Big)
+                        _BigGraph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                        _BigGraph.DrawImage(_OutBMP, 0, 0, _Big.Width, _Big.Height)
+                    End Using
+                    _Big.SetResolution(96, 96)
+                    _Big.Save(_StrUp & "\Work\Kabegami.bmp", Imaging.ImageFormat.Bmp)
+                End Using
+                ' WallpaperStyle "0" with TileWallpaper "0" shows the bitmap centred and not
+                ' tiled. The values are written before the wallpaper call so that it picks them
+                ' up.
+                _FamilyNames = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True)
+                If _FamilyNames Is Nothing = False Then
+                    _FamilyNames.SetValue("Wallpaperstyle", "0")
+                    _FamilyNames.SetValue("TileWallpaper", "0")
+                    _FamilyNames.Close()
+                End If
+                ' The path is marshalled as an ANSI string, so the startup folder must be
+                ' representable in the system code page.
+                SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, _StrUp & "\Work\Kabegami.bmp", SPIF_UPDATEINIFILE Or SPIF_SENDWININICHANGE)
+                _FormMain._StsMsg.Text = "壁紙に設定しました"
+                Exit Sub
+            Else
+                Exit Sub
+            End If
+            ' Reached only for the four file formats. The clipboard and wallpaper branches set
+            ' their own message and return early.
+            _FormMain._StsMsg.Text = _FormMain._TB_File4.Text & "に出力しました"
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+End Module
