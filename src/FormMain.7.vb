@@ -1,7 +1,7 @@
 Option Strict On
 
 Imports System.Runtime.InteropServices
-Imports OzPB.OzPB
+Imports OzPB
 Imports System.Drawing.Imaging
 
 
@@ -583,7 +583,7 @@ Partial Public Class FormMain
     ''' <param name="_PB">ピクチャーボックス</param>
     ''' <param name="_Src">ビットマップ</param>
     ''' -------------------------------------------------------------------------------------
-    Friend Sub _PBSrc(ByVal _PB As OzPB.OzPB, _
+    Friend Sub _PBSrc(ByVal _PB As OzPB, _
                         ByVal _Src As Bitmap)
         Try
             _PB.Clear()

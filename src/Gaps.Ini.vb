@@ -1,0 +1,5 @@
+' TEMPORARY skeleton (issue 6): move each member into Module1.vb with its real body, then delete this file.
+Partial Module Module1
+    Public Sub _ReadIni()
+    End Sub
+End Module

@@ -1,0 +1,41 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program once, as Module1.Main does it, on its own STA thread, and waits until
+''' _ReadIni has set _IniDone. Every test talks to that one running form.
+''' </summary>
+Public Module AppFixture
+    Public ReadOnly _Dir As String = AppDomain.CurrentDomain.BaseDirectory
+    Private ReadOnly _Started As Boolean = _Start()
+
+    Private Function _Start() As Boolean
+        For Each _Sub As String In {"Temp", "Work", "SPI"}
+            If Directory.Exists(Path.Combine(_Dir, _Sub)) Then Directory.Delete(Path.Combine(_Dir, _Sub), True)
+        Next
+        File.Delete(Path.Combine(_Dir, "WelmeLio.txt"))
+        Directory.CreateDirectory(Path.Combine(_Dir, "Mask"))
+        Dim _Th As New Thread(AddressOf Module1.Main)
+        _Th.SetApartmentState(ApartmentState.STA)
+        _Th.IsBackground = True
+        _Th.Start()
+        Dim _Sw As Stopwatch = Stopwatch.StartNew()
+        Do Until Module1._IniDone OrElse _Sw.Elapsed.TotalSeconds > 60
+            Thread.Sleep(100)
+        Loop
+        Return Module1._IniDone
+    End Function
+
+    ''' <summary>Runs _Act on the form's thread once the program is up.</summary>
+    Public Sub _UI(ByVal _Act As Action)
+        Assert.True(_Started, "the program did not finish its start-up")
+        _FormMain.Invoke(_Act)
+    End Sub
+
+    ''' <summary>Reads a value on the form's thread.</summary>
+    Public Function _UI(Of T)(ByVal _Fn As Func(Of T)) As T
+        Assert.True(_Started, "the program did not finish its start-up")
+        Return DirectCast(_FormMain.Invoke(_Fn), T)
+    End Function
+End Module
