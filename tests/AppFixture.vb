@@ -20,6 +20,12 @@ Public Module AppFixture
         _Th.SetApartmentState(ApartmentState.STA)
         _Th.IsBackground = True
         _Th.Start()
+        ' Closes the window as 終了 does before the runner ends, so the program's thread ends cleanly.
+        AddHandler AppDomain.CurrentDomain.ProcessExit,
+            Sub()
+                If _FormMain.IsHandleCreated Then _FormMain.Invoke(New Action(AddressOf _FormMain.Close))
+                _Th.Join(10000)
+            End Sub
         Dim _Sw As Stopwatch = Stopwatch.StartNew()
         Do Until Module1._IniDone OrElse _Sw.Elapsed.TotalSeconds > 60
             Thread.Sleep(100)
