@@ -1,4 +1,4 @@
-' Stand-in for the outside up-down control OzUD (skeleton).
+' Stand-in for the outside up-down control OzUD: a NumericUpDown that carries the designer's other settings.
 Namespace OzUD
     Public Class OzUD
         Inherits NumericUpDown
@@ -20,6 +20,7 @@ Namespace OzUD
             AllSelect
             NoSelection
         End Enum
+        ' Set by the designer only.
         Public Property AutoSizeMode As AutoSizeMode
         Public Property AddButtonColor As Color
         Public Property AllowKeyInput As Boolean
@@ -34,5 +35,17 @@ Namespace OzUD
         Public Property SelectionColor As Color
         Public Property SubButtonColor As Color
         Public Property ValueOnEnter As ENumValueOnEnter
+
+        Public Sub New()
+            ' Mono docks the inner text box over the whole control, under the spin buttons, so a
+            ' right-aligned value (TextAlign = Right, as the designer sets) is hidden behind them.
+            ' Moving the text box to the front of the child list makes the buttons dock first and
+            ' the text box fill only the space left of them.
+            Dim txt As Control = Nothing
+            For Each c As Control In Controls
+                If TypeOf c Is TextBox Then txt = c
+            Next
+            If txt IsNot Nothing Then txt.BringToFront()
+        End Sub
     End Class
 End Namespace
