@@ -46,6 +46,31 @@ Namespace OzUD
                 If TypeOf c Is TextBox Then txt = c
             Next
             If txt IsNot Nothing Then txt.BringToFront()
+            ' A right click on the text box or the spin buttons opens this control's own menu with this
+            ' control as its source, as on Windows; Mono would show it with the inner control as source.
+            AddHandler _Fwd.Opening, AddressOf _FwdOpening
+        End Sub
+
+        Private ReadOnly _Fwd As New ContextMenuStrip
+
+        Public Overrides Property ContextMenuStrip As ContextMenuStrip
+            Get
+                Return MyBase.ContextMenuStrip
+            End Get
+            Set(value As ContextMenuStrip)
+                MyBase.ContextMenuStrip = value
+                For Each c As Control In Controls
+                    c.ContextMenuStrip = _Fwd
+                    c.ContextMenu = Nothing
+                Next
+            End Set
+        End Property
+
+        Private Sub _FwdOpening(sender As Object, e As System.ComponentModel.CancelEventArgs)
+            e.Cancel = True
+            Dim pt As Point = Cursor.Position
+            Dim m As Message = Message.Create(Handle, &H7B, Handle, New IntPtr((pt.Y << 16) Or (pt.X And &HFFFF)))
+            WndProc(m)
         End Sub
     End Class
 End Namespace

@@ -14,7 +14,10 @@ Public Class StartTests
         Dim _UD As OzUD.OzUD = _FormMain._UD_LocX2
         For Each _Item As String In {"_MI_Max", "_MI_0", "_MI_Min"}
             Dim _Val As Decimal = _UI(Function()
-                                          _FormMain._CMS.Show(_UD, New Point(1, 1))
+                                          ' A right click reaches the up-down as WM_CONTEXTMENU.
+                                          Dim _Pt As Point = _UD.PointToScreen(New Point(5, 5))
+                                          Dim _Msg As Message = Message.Create(_UD.Handle, &H7B, _UD.Handle, New IntPtr((_Pt.Y << 16) Or _Pt.X))
+                                          GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(_UD, New Object() {_Msg})
                                           CType(_FormMain._CMS.Items(_Item), ToolStripMenuItem).PerformClick()
                                           _FormMain._CMS.Close()
                                           Return _UD.Value
