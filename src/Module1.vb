@@ -668,6 +668,9 @@ Partial Module Module1
                 Dim _dst As IntPtr = _g.GetHdc()
                 BitBlt(_dst, 0, 0, _ScrnBMP.Width, _ScrnBMP.Height, _SrcDc, 0, 0, SRCCOPY)
                 _g.ReleaseHdc(_dst)
+                ' Under Mono, libgdiplus's BitBlt leaves the Graphics copying instead of blending,
+                ' which would wipe everything around the cursor drawn below.
+                _g.CompositingMode = CompositingMode.SourceOver
                 ReleaseDC(System.IntPtr.Zero, _SrcDc)
                 DeleteObject(_SrcDc)
                 Dim _MousePos As Point = Cursor.Position
@@ -678,11 +681,10 @@ Partial Module Module1
             ' Only targets 1 and 2 are saved. Any other target captures into _ScrnBMP and discards
             ' the result.
             If _Tgt = 1 Then
-                _ScrnBMP.Save(_StrUp & "\Work\Screen1.bmp", Imaging.ImageFormat.Bmp)
+                _ScrnBMP.Save(Path.Combine(_StrUp, "Work", "Screen1.bmp"), Imaging.ImageFormat.Bmp)
             ElseIf _Tgt = 2 Then
-                _ScrnBMP.Save(_StrUp & "\Work\Screen2.bmp", Imaging.ImageFormat.Bmp)
+                _ScrnBMP.Save(Path.Combine(_StrUp, "Work", "Screen2.bmp"), Imaging.ImageFormat.Bmp)
             End If
-            _ScrnBMP.Dispose()
         Catch ex As Exception
             _LogOut(ex)
         End Try
@@ -901,16 +903,16 @@ Partial Module Module1
                 Else
                     _OutSIZE.Width = CInt(_OutBMP.Width * _Src_HEIGHT / _OutBMP.Height)
                 End If
-                ' The scaled copy takes the output's resolution while drawing, then is saved at 96
-                ' dpi.
+                ' The scaled copy is saved at 96 dpi. (It does not take the output's resolution:
+                ' drawing to a given size ignores it, and a new Bitmap under Mono has 0 dpi, which
+                ' SetResolution refuses.)
                 Using _Big As New Bitmap(_OutSIZE.Width, _OutSIZE.Height)
-                    _Big.SetResolution(_OutBMP.HorizontalResolution, _OutBMP.VerticalResolution)
                     Using _BigGraph As Graphics = Graphics.FromImage(_Big)
                         _BigGraph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                         _BigGraph.DrawImage(_OutBMP, 0, 0, _Big.Width, _Big.Height)
                     End Using
                     _Big.SetResolution(96, 96)
-                    _Big.Save(_StrUp & "\Work\Kabegami.bmp", Imaging.ImageFormat.Bmp)
+                    _Big.Save(Path.Combine(_StrUp, "Work", "Kabegami.bmp"), Imaging.ImageFormat.Bmp)
                 End Using
                 ' WallpaperStyle "0" with TileWallpaper "0" shows the bitmap centred and not
                 ' tiled. The values are written before the wallpaper call so that it picks them
