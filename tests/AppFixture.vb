@@ -9,6 +9,8 @@ Imports System.Threading
 Public Module AppFixture
     Public ReadOnly _Dir As String = AppDomain.CurrentDomain.BaseDirectory
     Private ReadOnly _Started As Boolean = _Start()
+    ''' <summary>The status bar's text as start-up left it.</summary>
+    Public _StartMsg As String
 
     Private Function _Start() As Boolean
         For Each _Sub As String In {"Temp", "Work", "SPI"}
@@ -30,6 +32,7 @@ Public Module AppFixture
         Do Until Module1._IniDone OrElse _Sw.Elapsed.TotalSeconds > 60
             Thread.Sleep(100)
         Loop
+        If Module1._IniDone Then _StartMsg = CStr(_FormMain.Invoke(Function() _FormMain._StsMsg.Text))
         Return Module1._IniDone
     End Function
 

@@ -3,7 +3,7 @@ Public Class StartTests
     <Fact>
     Public Sub FormComesUpWithTabsAndFolders()
         Assert.Equal(4, _UI(Function() _FormMain._TC.TabPages.Count))
-        Assert.Equal("初期化終了", _UI(Function() _FormMain._StsMsg.Text))
+        Assert.Equal("初期化終了", _StartMsg)
         For Each _Sub As String In {"Temp", "Work", "SPI", "Mask"}
             Assert.True(Directory.Exists(Path.Combine(_Dir, _Sub)), _Sub)
         Next
