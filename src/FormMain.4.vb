@@ -582,9 +582,27 @@ Partial Public Class FormMain
                     Ck.Checked = F._UseMonoCol
                     B.BackColor = F._MonoCol : B.Text = "モノカラー色"
             End Select
+            _NoWkCB = False
             ' The image is rebuilt with the newly selected colour treatment.
             _SetImg(_Tgt, F._FileName)
-            _NoWkCB = False
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+    End Sub
+    Private Sub _CbBx_ClipType_Changed(sender As System.Object, e As System.EventArgs) Handles _CbBx_ClipType1.SelectedIndexChanged, _CbBx_ClipType2.SelectedIndexChanged
+        Try
+            Dim C As ComboBox = DirectCast(sender, ComboBox), F As _StrcFileAtr
+            ' Only the four stars, clip types 6 to 9, use the inner ratio.
+            Dim Star As Boolean = C.SelectedIndex >= 6 AndAlso C.SelectedIndex <= 9
+            If C.Name.EndsWith("1") Then
+                _Tgt = 1 : _FileAtr1._TrimType = C.SelectedIndex
+                F = _FileAtr1 : _UD_InDia1.Enabled = Star
+            Else
+                _Tgt = 2 : _FileAtr2._TrimType = C.SelectedIndex
+                F = _FileAtr2 : _UD_InDia2.Enabled = Star
+            End If
+            ' The image is rebuilt with the newly selected clip shape.
+            _SetImg(_Tgt, F._FileName)
         Catch ex As Exception
             _LogOut(ex)
         End Try

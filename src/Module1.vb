@@ -461,6 +461,457 @@ Partial Module Module1
         End Try
 
     End Sub
+    ''' <summary>
+    ''' Clip types. Type 0 keeps the whole picture; the other types are the indexes of the clip
+    ''' lists.
+    ''' </summary>
+    Public Enum _KndTrim
+        Original = 0
+    End Enum
+    Public Function _GetSrc(ByVal _BMP As Bitmap, ByVal _SrcFile As String, ByVal _Tgt As Integer) As Bitmap
+
+        Dim _SrcBMP As Bitmap = Nothing
+        Try
+            Dim _FA As _StrcFileAtr = _FileAtr1
+            If _Tgt = 2 Then
+                _FA = _FileAtr2
+            End If
+            ' "*" and "#" stand for the work files that _GetClipBd and _GetScrn write for this
+            ' image, "%" for a blank of the picture box's size; anything else is a file path.
+            Dim _Fn As String = _SrcFile
+            If _SrcFile = "*" Then
+                _Fn = _StrUp & "\Work\ClipBoard" & _Tgt.ToString & ".bmp"
+            ElseIf _SrcFile = "#" Then
+                _Fn = _StrUp & "\Work\Screen" & _Tgt.ToString & ".bmp"
+            End If
+            If _SrcFile = "%" Then
+                ' Without the blank colour the blank stays transparent.
+                _SrcBMP = New Bitmap(_BMP.Width, _BMP.Height)
+                If _FA._UseBlnkCol = True Then
+                    Using _g As Graphics = Graphics.FromImage(_SrcBMP)
+                        _g.Clear(_FA._BlnkCol)
+                    End Using
+                End If
+            ElseIf File.Exists(_Fn) = True Then
+                ' The picture is copied and the file closed at once, because the work files are
+                ' written again while the picture is in use.
+                Using _fs As New FileStream(_Fn, FileMode.Open, FileAccess.Read), _FileBMP As Image = Image.FromStream(_fs)
+                    _SrcBMP = New Bitmap(_FileBMP)
+                End Using
+            Else
+                Return Nothing
+            End If
+            If _Tgt = 1 Then
+                _FileAtr1._OrgBMP = _SrcBMP
+                _FileAtr1._OrgSize = _SrcBMP.Size
+            ElseIf _Tgt = 2 Then
+                _FileAtr2._OrgBMP = _SrcBMP
+                _FileAtr2._OrgSize = _SrcBMP.Size
+            End If
+            Dim _Txt As String = "W：" & _SrcBMP.Width.ToString & "×H：" & _SrcBMP.Height.ToString
+            If _FormMain.InvokeRequired Then
+                _FormMain.Invoke(New _DlgIntStr(AddressOf _FormMain._TB_OrgSizeTxt), _Tgt, _Txt)
+            Else
+                _FormMain._TB_OrgSizeTxt(_Tgt, _Txt)
+            End If
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+        Return _SrcBMP
+
+    End Function
+    Public Sub _GetClipBd(ByVal _Tgt As Integer)
+
+        Try
+            ' Only a picture is taken. Without one the work file stays as it was.
+            If Clipboard.ContainsImage = True Then
+                Using _ClipImg As Image = Clipboard.GetImage, _fs As New FileStream(_StrUp & "\Work\ClipBoard" & _Tgt.ToString & ".bmp", FileMode.Create)
+                    _ClipImg.Save(_fs, Imaging.ImageFormat.Bmp)
+                End Using
+            End If
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Function _ColChg(ByVal _Tgt As Integer, ByVal _FA As _StrcFileAtr, ByVal _SrcBMP As Bitmap) As Bitmap
+
+        Dim _ColBMP As Bitmap = Nothing
+        Try
+            Dim _W As Integer = _SrcBMP.Width
+            Dim _H As Integer = _SrcBMP.Height
+            ' Always a new bitmap, since the source is the original kept in _OrgBMP.
+            _ColBMP = New Bitmap(_W, _H)
+            Using _g As Graphics = Graphics.FromImage(_ColBMP)
+                If _FA._ColType = 0 Then
+                    _g.DrawImage(_SrcBMP, New Rectangle(0, 0, _W, _H))
+                Else
+                    ' Grey scale and mono colour both start from the grey picture. With the
+                    ' grey scale colour, each output channel is also multiplied by that colour's
+                    ' channel, so black stays black and white becomes the colour.
+                    Dim _Mat As ColorMatrix = _CM
+                    If _FA._ColType = 1 AndAlso _FA._UseGrySclCol = True Then
+                        Dim _Rgb() As Single = {_FA._GrySclCol.R / 255.0F, _FA._GrySclCol.G / 255.0F, _FA._GrySclCol.B / 255.0F}
+                        _Mat = New ColorMatrix
+                        For _Row As Integer = 0 To 2
+                            For _Col As Integer = 0 To 2
+                                _Mat(_Row, _Col) = _CM(_Row, _Col) * _Rgb(_Col)
+                            Next
+                        Next
+                    End If
+                    _IA.SetColorMatrix(_Mat)
+                    _g.DrawImage(_SrcBMP, New Rectangle(0, 0, _W, _H), 0, 0, _W, _H, GraphicsUnit.Pixel, _IA)
+                End If
+            End Using
+            If _FA._ColType = 0 Then
+                If _FA._UseTransCol = True Then
+                    _ColBMP.MakeTransparent(_FA._TrnsCol)
+                End If
+            ElseIf _FA._ColType = 2 Then
+                ' Two tones: a grey of 128 or more becomes the light tone (white, or the mono
+                ' colour), a darker one black. Alpha is kept.
+                Dim _Light As Color = Color.White
+                If _FA._UseMonoCol = True Then
+                    _Light = _FA._MonoCol
+                End If
+                Dim _BD As BitmapData = _BMPEx._BeginAccess(_ColBMP)
+                For y As Integer = 0 To _BD.Height - 1
+                    For x As Integer = 0 To _BD.Width - 1
+                        Dim _Px As Color = _BMPEx._GetPixelEx(_BD, x, y)
+                        If _Px.R >= 128 Then
+                            _BMPEx._SetPixelEx(_BD, x, y, Color.FromArgb(_Px.A, _Light))
+                        Else
+                            _BMPEx._SetPixelEx(_BD, x, y, Color.FromArgb(_Px.A, Color.Black))
+                        End If
+                    Next
+                Next
+                _BMPEx._EndAccess(_ColBMP, _BD)
+            End If
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+        Return _ColBMP
+
+    End Function
+    Public Function _BaseRot(ByVal _Tgt As Integer, ByVal _FA As _StrcFileAtr, ByVal _ColBMP As Bitmap) As Bitmap
+
+        Dim _RotBMP As Bitmap = _ColBMP
+        Try
+            ' Types 1 to 5 turn or flip the colour picture in place. Type 6 draws it turned by
+            ' _RotDeg (clockwise) in the middle of a canvas that holds the turned corners, then
+            ' _DrwRot trims the empty canvas around it.
+            Select Case _FA._RotType
+                Case 1
+                    _RotBMP.RotateFlip(RotateFlipType.Rotate90FlipNone)
+                Case 2
+                    _RotBMP.RotateFlip(RotateFlipType.Rotate270FlipNone)
+                Case 3
+                    _RotBMP.RotateFlip(RotateFlipType.Rotate180FlipNone)
+                Case 4
+                    _RotBMP.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                Case 5
+                    _RotBMP.RotateFlip(RotateFlipType.RotateNoneFlipY)
+                Case 6
+                    Dim _Rad As Double = _FA._RotDeg * Math.PI / 180
+                    Dim _Cos As Double = Math.Abs(Math.Cos(_Rad))
+                    Dim _Sin As Double = Math.Abs(Math.Sin(_Rad))
+                    Dim _W As Integer = CInt(Math.Ceiling(_ColBMP.Width * _Cos + _ColBMP.Height * _Sin))
+                    Dim _H As Integer = CInt(Math.Ceiling(_ColBMP.Width * _Sin + _ColBMP.Height * _Cos))
+                    Using _Canvas As New Bitmap(_W, _H)
+                        Using _g As Graphics = Graphics.FromImage(_Canvas)
+                            _g.TranslateTransform(_W / 2.0F, _H / 2.0F)
+                            _g.RotateTransform(_FA._RotDeg)
+                            _g.DrawImage(_ColBMP, -_ColBMP.Width / 2.0F, -_ColBMP.Height / 2.0F, _ColBMP.Width, _ColBMP.Height)
+                        End Using
+                        _RotBMP = _DrwRot(_Canvas, _Tgt, _FA)
+                    End Using
+            End Select
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+        Return _RotBMP
+
+    End Function
+    Public Function _ClipRot(ByVal _Tgt As Integer, ByRef _FA As _StrcFileAtr, ByVal _RotBMP As Bitmap) As Bitmap
+
+        Dim _ClipBMP As Bitmap = Nothing
+        Try
+            Dim _Rct As Rectangle = _FA._ClipRect
+            _FA._ClipGP = Nothing
+            _FA._ClipPoly = Nothing
+            _FA._ClipRgn = Nothing
+            _FA._ClipLineImg = Nothing
+            ' Without a clip type or a clip rectangle the layer is the whole picture, and no
+            ' outline is drawn.
+            If _FA._TrimType = _KndTrim.Original OrElse _Rct.Width = 0 OrElse _Rct.Height = 0 Then
+                _ClipBMP = New Bitmap(_RotBMP)
+                _FA._RotClipRect = New Rectangle(0, 0, _RotBMP.Width, _RotBMP.Height)
+                _FA._ClipImg = _ClipBMP
+                Return _ClipBMP
+            End If
+            Dim _ListPoly As List(Of PointF()) = _ListPoly1
+            Dim _ListPolySize As List(Of Size) = _ListPolySize1
+            Dim _ListRgn As List(Of Region) = _ListRgn1
+            Dim _ListRgnSize As List(Of Size) = _ListRgnSize1
+            If _Tgt = 2 Then
+                _ListPoly = _ListPoly2
+                _ListPolySize = _ListPolySize2
+                _ListRgn = _ListRgn2
+                _ListRgnSize = _ListRgnSize2
+            End If
+            ' The shape is made at its own size _Sz from the origin: 1 rectangle, 2 ellipse, 3 to
+            ' 9 the polygons, 10 and on the masks.
+            Dim _GP As New GraphicsPath
+            Dim _Rgn As Region = Nothing
+            Dim _Sz As SizeF = New SizeF(1, 1)
+            Select Case _FA._TrimType
+                Case 1
+                    _GP.AddRectangle(New RectangleF(0, 0, 1, 1))
+                Case 2
+                    _GP.AddEllipse(0.0F, 0.0F, 1.0F, 1.0F)
+                Case 3 To 9
+                    _GP.AddPolygon(_ListPoly(_FA._TrimType - 3))
+                    _Sz = _ListPolySize(_FA._TrimType - 3)
+                Case Else
+                    _Rgn = _ListRgn(_FA._TrimType - 10).Clone
+                    _Sz = _ListRgnSize(_FA._TrimType - 10)
+            End Select
+            ' Scaled to fill the clip rectangle, moved onto it, then turned about its centre.
+            ' Each call prepends, so a point is scaled first and turned last.
+            Dim _M As New Matrix
+            _M.RotateAt(_FA._RotClipDeg, New PointF(_Rct.X + _Rct.Width / 2.0F, _Rct.Y + _Rct.Height / 2.0F))
+            _M.Translate(_Rct.X, _Rct.Y)
+            _M.Scale(_Rct.Width / _Sz.Width, _Rct.Height / _Sz.Height)
+            If _Rgn Is Nothing Then
+                _GP.Transform(_M)
+                _Rgn = New Region(_GP)
+            Else
+                ' A mask has no outline path, so its path is the region's own scan rectangles.
+                _Rgn.Transform(_M)
+                For Each _Scan As RectangleF In _Rgn.GetRegionScans(New Matrix)
+                    _GP.AddRectangle(_Scan)
+                Next
+            End If
+            Using _g As Graphics = Graphics.FromImage(_RotBMP)
+                _FA._RotClipRect = Rectangle.Round(_Rgn.GetBounds(_g))
+            End Using
+            Dim _Bnd As Rectangle = _FA._RotClipRect
+            ' The clip image and the outline image both start at the turned shape's top-left.
+            Dim _LocRgn As Region = _Rgn.Clone
+            _LocRgn.Translate(-_Bnd.X, -_Bnd.Y)
+            _ClipBMP = New Bitmap(_Bnd.Width, _Bnd.Height)
+            Using _g As Graphics = Graphics.FromImage(_ClipBMP)
+                _g.SetClip(_LocRgn, CombineMode.Replace)
+                _g.DrawImage(_RotBMP, -_Bnd.X, -_Bnd.Y, _RotBMP.Width, _RotBMP.Height)
+            End Using
+            ' The outline is the band of the shape that a shift of 3 pixels up, down, left or
+            ' right leaves, painted red.
+            Dim _Inner As Region = _LocRgn.Clone
+            For Each _Off As Point In New Point() {New Point(3, 0), New Point(-3, 0), New Point(0, 3), New Point(0, -3)}
+                Using _Sft As Region = _LocRgn.Clone
+                    _Sft.Translate(_Off.X, _Off.Y)
+                    _Inner.Intersect(_Sft)
+                End Using
+            Next
+            Dim _Line As Region = _LocRgn.Clone
+            _Line.Exclude(_Inner)
+            Dim _LineBMP As New Bitmap(_Bnd.Width, _Bnd.Height)
+            Using _g As Graphics = Graphics.FromImage(_LineBMP)
+                _g.FillRegion(Brushes.Red, _Line)
+            End Using
+            _FA._ClipGP = _GP
+            _FA._ClipPoly = _GP.PathPoints
+            _FA._ClipRgn = _Rgn
+            _FA._ClipImg = _ClipBMP
+            _FA._ClipLineImg = _LineBMP
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+        Return _ClipBMP
+
+    End Function
+    Public Sub _MakePoly(ByVal _Tgt As Integer)
+
+        Try
+            ' Corners of 三角形, 菱形, 五角形, 三芒星, 四芒星, 五芒星 and 六芒星, in the order of the
+            ' clip list from type 3. The last four are stars.
+            Dim _Corner() As Integer = {3, 4, 5, 3, 4, 5, 6}
+            For _T As Integer = 1 To 2
+                If _Tgt <> 0 AndAlso _Tgt <> _T Then
+                    Continue For
+                End If
+                Dim _ListPoly As List(Of PointF()) = _ListPoly1
+                Dim _ListPolySize As List(Of Size) = _ListPolySize1
+                Dim _InDia As Integer = _FileAtr1._InDia
+                If _T = 2 Then
+                    _ListPoly = _ListPoly2
+                    _ListPolySize = _ListPolySize2
+                    _InDia = _FileAtr2._InDia
+                End If
+                _ListPoly.Clear()
+                _ListPolySize.Clear()
+                For _I As Integer = 0 To 6
+                    Dim _Star As Boolean = _I >= 3
+                    Dim _N As Integer = _Corner(_I)
+                    If _Star = True Then
+                        _N = _N * 2
+                    End If
+                    ' Points on a circle of radius 100 from the top, clockwise. Every second
+                    ' point of a star lies on the inner circle, _InDia percent of the outer.
+                    Dim _Pts(_N - 1) As PointF
+                    For _P As Integer = 0 To _N - 1
+                        Dim _Rad As Double = (-90 + 360 * _P / _N) * Math.PI / 180
+                        Dim _Len As Double = 100
+                        If _Star = True AndAlso _P Mod 2 = 1 Then
+                            _Len = _InDia
+                        End If
+                        _Pts(_P) = New PointF(CSng(_Len * Math.Cos(_Rad)), CSng(_Len * Math.Sin(_Rad)))
+                    Next
+                    ' Moved to the origin; the shape's size is its own bounds.
+                    Dim _Bnd As RectangleF
+                    Using _GP As New GraphicsPath
+                        _GP.AddPolygon(_Pts)
+                        _Bnd = _GP.GetBounds
+                    End Using
+                    For _P As Integer = 0 To _N - 1
+                        _Pts(_P) = New PointF(_Pts(_P).X - _Bnd.X, _Pts(_P).Y - _Bnd.Y)
+                    Next
+                    _ListPoly.Add(_Pts)
+                    _ListPolySize.Add(Size.Round(_Bnd.Size))
+                Next
+            Next
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _MakeRgn(ByVal _Tgt As Integer)
+
+        Try
+            If _Tgt = 0 OrElse _Tgt = 1 Then
+                _ListRgn1.Clear()
+                _ListRgnSize1.Clear()
+            End If
+            If _Tgt = 0 OrElse _Tgt = 2 Then
+                _ListRgn2.Clear()
+                _ListRgnSize2.Clear()
+            End If
+            Dim _Files() As String = Directory.GetFiles(_StrUp & "\Mask")
+            Array.Sort(_Files)
+            For Each _Fn As String In _Files
+                ' Only picture files, by the extension list, become masks.
+                If Array.IndexOf(_ExtList, Path.GetExtension(_Fn).ToLower) = -1 Then
+                    Continue For
+                End If
+                ' Each run of dark (brightness under 0.5), opaque (alpha over 127) pixels in a row
+                ' becomes one rectangle of the mask's path.
+                Dim _GP As New GraphicsPath
+                Using _fs As New FileStream(_Fn, FileMode.Open, FileAccess.Read), _FileBMP As Image = Image.FromStream(_fs)
+                    Using _MaskBMP As New Bitmap(_FileBMP)
+                        Dim _BD As BitmapData = _BMPEx._BeginAccess(_MaskBMP)
+                        For y As Integer = 0 To _BD.Height - 1
+                            Dim _X0 As Integer = -1
+                            For x As Integer = 0 To _BD.Width
+                                Dim _In As Boolean = False
+                                If x < _BD.Width Then
+                                    Dim _Px As Color = _BMPEx._GetPixelEx(_BD, x, y)
+                                    _In = _Px.A > 127 AndAlso _Px.GetBrightness < 0.5
+                                End If
+                                If _In = True AndAlso _X0 = -1 Then
+                                    _X0 = x
+                                ElseIf _In = False AndAlso _X0 > -1 Then
+                                    _GP.AddRectangle(New Rectangle(_X0, y, x - _X0, 1))
+                                    _X0 = -1
+                                End If
+                            Next
+                        Next
+                        _BMPEx._EndAccess(_MaskBMP, _BD)
+                    End Using
+                End Using
+                ' Moved to the origin, so the shape fills the clip rectangle; its size is its
+                ' own bounds.
+                Dim _Bnd As RectangleF = _GP.GetBounds
+                Dim _M As New Matrix
+                _M.Translate(-_Bnd.X, -_Bnd.Y)
+                _GP.Transform(_M)
+                Dim _Rgn As New Region(_GP)
+                If _Tgt = 0 OrElse _Tgt = 1 Then
+                    _ListRgn1.Add(_Rgn)
+                    _ListRgnSize1.Add(Size.Round(_Bnd.Size))
+                End If
+                If _Tgt = 0 OrElse _Tgt = 2 Then
+                    _ListRgn2.Add(_Rgn.Clone)
+                    _ListRgnSize2.Add(Size.Round(_Bnd.Size))
+                End If
+                ' The names join both clip lists once, when both images are made at start.
+                If _Tgt = 0 Then
+                    _FormMain._CbBxItemAdd(Path.GetFileNameWithoutExtension(_Fn))
+                End If
+            Next
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _UD_Work(ByVal _UD As OzUD.OzUD)
+
+        Try
+            ' The last character of the name is the image, the rest the value it sets.
+            Dim _Tgt As Integer = 1
+            Dim _FA As _StrcFileAtr = _FileAtr1
+            If _UD.Name.EndsWith("2") Then
+                _Tgt = 2
+                _FA = _FileAtr2
+            End If
+            Dim _Kind As String = _UD.Name.Substring(0, _UD.Name.Length - 1)
+            Dim _Val As Integer = CInt(_UD.Value)
+            Select Case _Kind
+                Case "_UD_X"
+                    _FA._ClipRect.X = _Val
+                Case "_UD_Y"
+                    _FA._ClipRect.Y = _Val
+                Case "_UD_W"
+                    _FA._ClipRect.Width = _Val
+                Case "_UD_H"
+                    _FA._ClipRect.Height = _Val
+                Case "_UD_InDia"
+                    _FA._InDia = _Val
+                Case "_UD_RotDeg"
+                    _FA._RotDeg = _Val
+                Case "_UD_RotClip"
+                    _FA._RotClipDeg = _Val
+                Case "_UD_LocX"
+                    _FA._MrgLoc.X = _Val
+                Case "_UD_LocY"
+                    _FA._MrgLoc.Y = _Val
+                Case "_UD_Zoom"
+                    _FA._Zoom = _Val
+                Case "_UD_Opa"
+                    _FA._Opa = _Val
+            End Select
+            If _Tgt = 1 Then
+                _FileAtr1 = _FA
+            Else
+                _FileAtr2 = _FA
+            End If
+            ' The Leave handler compares the value with this Tag, so work runs only on a change.
+            CType(_UD, Control).Tag = _UD.Value
+            ' The merge placement only needs a new merge; the others rebuild the image.
+            Select Case _Kind
+                Case "_UD_LocX", "_UD_LocY", "_UD_Zoom", "_UD_Opa"
+                    _MrgBMP()
+                    _FormMain._DspMrgSize()
+                Case Else
+                    If _Kind = "_UD_InDia" Then
+                        _MakePoly(_Tgt)
+                    End If
+                    _SetImg(_Tgt, _FA._FileName)
+            End Select
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
     Public Sub _SetImg(ByVal _Tgt As Integer, ByVal _SrcFile As String)
 
         Dim _SrcBMP As Bitmap = Nothing
@@ -469,14 +920,13 @@ Partial Module Module1
             Dim _RotClipBMP As Bitmap = Nothing
             Dim _StrcFile As New _StrcFileAtr
             Dim _PB As OzPB = Nothing
-            ' Returns while a set is already running or any no-work flag is raised, and does so
+            ' Returns while a set is already running or a no-work flag is raised, and does so
             ' before the guard is taken. This keeps the nested event handlers from starting the
-            ' pipeline again.
+            ' pipeline again. _NoWkTB and _NoWkLV are not tested: _TB_File_Work runs under them
+            ' and sets the picture itself.
             If _FormMain Is Nothing = True OrElse
                 _InCodeSet = True OrElse
-                _NoWkTB = True OrElse
                 _NoWkCB = True OrElse
-                _NoWkLV = True OrElse
                 _NoWkTC = True OrElse
                 _NoWkUD = True OrElse
                 _NoWkFile = True Then

@@ -16,6 +16,15 @@ Public Module AppFixture
         Next
         File.Delete(Path.Combine(_Dir, "WelmeLio.txt"))
         Directory.CreateDirectory(Path.Combine(_Dir, "Mask"))
+        ' A 20x20 mask: black top-left and bottom-right, white bottom-left, transparent black top-right.
+        Using _Mask As New Bitmap(20, 20), _g As Graphics = Graphics.FromImage(_Mask)
+            _g.CompositingMode = Drawing2D.CompositingMode.SourceCopy
+            _g.Clear(Color.FromArgb(0, 0, 0, 0))
+            _g.FillRectangle(Brushes.Black, 0, 0, 10, 10)
+            _g.FillRectangle(Brushes.Black, 10, 10, 10, 10)
+            _g.FillRectangle(Brushes.White, 0, 10, 10, 10)
+            _Mask.Save(Path.Combine(_Dir, "Mask", "TestMask.png"), Imaging.ImageFormat.Png)
+        End Using
         Dim _Th As New Thread(AddressOf Module1.Main)
         _Th.SetApartmentState(ApartmentState.STA)
         _Th.IsBackground = True
