@@ -922,10 +922,12 @@ Partial Module Module1
             Dim _PB As OzPB = Nothing
             ' Returns while a set is already running or a no-work flag is raised, and does so
             ' before the guard is taken. This keeps the nested event handlers from starting the
-            ' pipeline again. _NoWkTB and _NoWkLV are not tested: _TB_File_Work runs under them
-            ' and sets the picture itself.
+            ' pipeline again. _TB_File_Work sets the picture under _NoWkTB or _NoWkLV, so only
+            ' both together stop it: a list pick raised inside a typed name leaves the picture to
+            ' the outer _TB_File_Work.
             If _FormMain Is Nothing = True OrElse
                 _InCodeSet = True OrElse
+                (_NoWkTB = True AndAlso _NoWkLV = True) OrElse
                 _NoWkCB = True OrElse
                 _NoWkTC = True OrElse
                 _NoWkUD = True OrElse
