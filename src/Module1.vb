@@ -916,24 +916,25 @@ Partial Module Module1
 
         Dim _SrcBMP As Bitmap = Nothing
         Dim _ColBMP As Bitmap = Nothing
+        ' Returns while a set is already running or a no-work flag is raised, and does so
+        ' before the guard is taken and outside the Try, so that the Finally of a refused nested
+        ' call does not clear the running call's guard. This keeps the nested event handlers
+        ' from starting the pipeline again. _TB_File_Work sets the picture under _NoWkTB or
+        ' _NoWkLV, so only both together stop it: a list pick raised inside a typed name leaves
+        ' the picture to the outer _TB_File_Work.
+        If _FormMain Is Nothing = True OrElse
+            _InCodeSet = True OrElse
+            (_NoWkTB = True AndAlso _NoWkLV = True) OrElse
+            _NoWkCB = True OrElse
+            _NoWkTC = True OrElse
+            _NoWkUD = True OrElse
+            _NoWkFile = True Then
+            Exit Sub
+        End If
         Try
             Dim _RotClipBMP As Bitmap = Nothing
             Dim _StrcFile As New _StrcFileAtr
             Dim _PB As OzPB = Nothing
-            ' Returns while a set is already running or a no-work flag is raised, and does so
-            ' before the guard is taken. This keeps the nested event handlers from starting the
-            ' pipeline again. _TB_File_Work sets the picture under _NoWkTB or _NoWkLV, so only
-            ' both together stop it: a list pick raised inside a typed name leaves the picture to
-            ' the outer _TB_File_Work.
-            If _FormMain Is Nothing = True OrElse
-                _InCodeSet = True OrElse
-                (_NoWkTB = True AndAlso _NoWkLV = True) OrElse
-                _NoWkCB = True OrElse
-                _NoWkTC = True OrElse
-                _NoWkUD = True OrElse
-                _NoWkFile = True Then
-                Exit Sub
-            End If
             ' Set only after the guard checks pass. The Finally block clears it again on every
             ' path, including the Exit Sub returns inside the Try.
             _InCodeSet = True
