@@ -704,21 +704,35 @@ Partial Module Module1
                 _g.SetClip(_LocRgn, CombineMode.Replace)
                 _g.DrawImage(_RotBMP, -_Bnd.X, -_Bnd.Y, _RotBMP.Width, _RotBMP.Height)
             End Using
-            ' The outline is the band of the shape that a shift of 3 pixels up, down, left or
-            ' right leaves, painted red.
-            Dim _Inner As Region = _LocRgn.Clone
-            For Each _Off As Point In New Point() {New Point(3, 0), New Point(-3, 0), New Point(0, 3), New Point(0, -3)}
-                Using _Sft As Region = _LocRgn.Clone
-                    _Sft.Translate(_Off.X, _Off.Y)
-                    _Inner.Intersect(_Sft)
-                End Using
-            Next
-            Dim _Line As Region = _LocRgn.Clone
-            _Line.Exclude(_Inner)
-            Dim _LineBMP As New Bitmap(_Bnd.Width, _Bnd.Height)
+            ' The outline: the shape is filled red, then only its pixels that have an outside
+            ' pixel (or the edge) within 3 pixels up, down, left or right are kept.
+            Dim _W As Integer = _Bnd.Width
+            Dim _H As Integer = _Bnd.Height
+            Dim _LineBMP As New Bitmap(_W, _H, PixelFormat.Format32bppArgb)
             Using _g As Graphics = Graphics.FromImage(_LineBMP)
-                _g.FillRegion(Brushes.Red, _Line)
+                _g.FillRegion(Brushes.Red, _LocRgn)
             End Using
+            Dim _BD As BitmapData = _LineBMP.LockBits(New Rectangle(0, 0, _W, _H), ImageLockMode.ReadWrite, PixelFormat.Format32bppArgb)
+            Dim _In(_W * _H - 1) As Integer
+            Dim _Out(_W * _H - 1) As Integer
+            Marshal.Copy(_BD.Scan0, _In, 0, _In.Length)
+            For y As Integer = 0 To _H - 1
+                For x As Integer = 0 To _W - 1
+                    If _In(y * _W + x) = 0 Then
+                        Continue For
+                    End If
+                    For _D As Integer = 1 To 3
+                        If x - _D < 0 OrElse x + _D >= _W OrElse y - _D < 0 OrElse y + _D >= _H OrElse
+                            _In(y * _W + x - _D) = 0 OrElse _In(y * _W + x + _D) = 0 OrElse
+                            _In((y - _D) * _W + x) = 0 OrElse _In((y + _D) * _W + x) = 0 Then
+                            _Out(y * _W + x) = _In(y * _W + x)
+                            Exit For
+                        End If
+                    Next
+                Next
+            Next
+            Marshal.Copy(_Out, 0, _BD.Scan0, _Out.Length)
+            _LineBMP.UnlockBits(_BD)
             _FA._ClipGP = _GP
             _FA._ClipPoly = _GP.PathPoints
             _FA._ClipRgn = _Rgn
