@@ -909,7 +909,7 @@ Partial Module Module1
                 _FileAtr2 = _FA
             End If
             ' The Leave handler compares the value with this Tag, so work runs only on a change.
-            CType(_UD, Control).Tag = _UD.Value
+            _UD.Tag = _UD.Value
             ' The merge placement only needs a new merge; the others rebuild the image.
             Select Case _Kind
                 Case "_UD_LocX", "_UD_LocY", "_UD_Zoom", "_UD_Opa"
