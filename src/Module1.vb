@@ -919,7 +919,11 @@ Partial Module Module1
                     If _Kind = "_UD_InDia" Then
                         _MakePoly(_Tgt)
                     End If
-                    _SetImg(_Tgt, _FA._FileName)
+                    ' While a drag on the picture fills the boxes, _PB_Clip_Changed rebuilds the
+                    ' image itself once all four are set.
+                    If _InCodePB = False Then
+                        _SetImg(_Tgt, _FA._FileName)
+                    End If
             End Select
         Catch ex As Exception
             _LogOut(ex)

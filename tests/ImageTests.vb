@@ -114,8 +114,14 @@ Public Class ImageTests
     <Fact>
     Public Sub ClipShapeFollowsItsRectangle()
         _Load("clip")
+        ' A drag on the picture fills X, Y, W and H.
         _UI(Sub()
                 _FormMain._CbBx_ClipType1.SelectedIndex = 1
+                _FormMain._PB1.OzSelectedRectangle = New Rectangle(5, 6, 30, 20)
+            End Sub)
+        Assert.Equal("5,6,30,20", _UI(Function() String.Join(",", _FormMain._UD_X1.Value, _FormMain._UD_Y1.Value, _FormMain._UD_W1.Value, _FormMain._UD_H1.Value)))
+        Assert.Equal(New Rectangle(5, 6, 30, 20), _UI(Function() _FileAtr1._RotClipRect))
+        _UI(Sub()
                 _FormMain._CtrlValue(_FormMain._UD_X1, "10")
                 _FormMain._CtrlValue(_FormMain._UD_Y1, "20")
                 _FormMain._CtrlValue(_FormMain._UD_W1, "40")
