@@ -1,3 +1,4 @@
+Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Imports System.Runtime.InteropServices
 
@@ -89,6 +90,143 @@ Partial Public Class BitmapEx
             MesBMP = _GetStrBMPSub(_Text, MesRct, _ItmNo, True)
             If MesBMP Is Nothing Then Return Nothing
             StrBMP = _GetStrBMPSub(_Text, MesRct, _ItmNo, False)
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+        Return StrBMP
+    End Function
+
+    '---------------------------------------------------------------------------------------
+    '    機能:文字列を文字タブの設定で描画したBitmapを返す
+    '    機能説明:_Mes=Trueでは広いBitmapに描き、描かれた範囲を_MesureStrで測って_Rctに返す。
+    '             _Mes=Falseでは測った範囲の大きさのBitmapに同じ位置関係で描く
+    '  引数:    _Text                   String       描く文字列（改行で複数行）
+    '           _Rct                    Rectangle    描かれた範囲
+    '           _ItmNo                  Integer      文字列アイテム
+    '           _Mes                    Boolean      測定用に描くか
+    '  戻り値:  Bitmap                  Bitmap       描いたBitmap　何も描かれなければNothing
+    '---------------------------------------------------------------------------------------
+    Public Function _GetStrBMPSub(ByVal _Text As String, ByRef _Rct As Rectangle, ByVal _ItmNo As Integer, ByVal _Mes As Boolean) As Bitmap
+        Dim StrBMP As Bitmap = Nothing
+        Try
+            Dim Fnt As Font = _RqFont
+            If Fnt Is Nothing Then
+                Dim Sty As FontStyle = FontStyle.Regular
+                If _RqBold Then Sty = Sty Or FontStyle.Bold
+                If _RqIta Then Sty = Sty Or FontStyle.Italic
+                Fnt = New Font(FontFamily.GenericSansSerif, _RqFntSiz, Sty)
+            End If
+            ' 新しいBitmapの解像度(96dpi)での文字の大きさと行の間隔
+            Dim Em As Single = Fnt.SizeInPoints * 96 / 72
+            Dim LH As Single = Fnt.GetHeight(96)
+            Dim Lines() As String = _Text.Replace(vbCrLf, vbLf).Split(CChar(vbLf))
+            Dim LPs(Lines.Length - 1) As GraphicsPath
+            Dim Lens(Lines.Length - 1) As Single
+            Dim MaxLen As Single = 0
+            Using GP As New GraphicsPath
+                For I As Integer = 0 To Lines.Length - 1
+                    LPs(I) = New GraphicsPath
+                    If _RqVirt Then
+                        ' 縦書き: 一文字ずつ下へ、行の幅の中央に並べる
+                        For J As Integer = 0 To Lines(I).Length - 1
+                            Using CP As New GraphicsPath
+                                CP.AddString(Lines(I)(J).ToString, Fnt.FontFamily, CInt(Fnt.Style), Em, New PointF(0, J * LH), StringFormat.GenericDefault)
+                                Dim CB As RectangleF = CP.GetBounds
+                                CP.Transform(New Matrix(1, 0, 0, 1, (LH - CB.Width) / 2 - CB.X, 0))
+                                LPs(I).AddPath(CP, False)
+                            End Using
+                        Next
+                        Lens(I) = Lines(I).Length * LH
+                    Else
+                        LPs(I).AddString(Lines(I), Fnt.FontFamily, CInt(Fnt.Style), Em, New PointF(0, I * LH), StringFormat.GenericDefault)
+                        Lens(I) = LPs(I).GetBounds.Right
+                    End If
+                    MaxLen = Math.Max(MaxLen, Lens(I))
+                Next
+                ' 揃え 0:左(上) 1:中央 2:右(下)。縦書きの行は右から左へ並べる
+                Dim Ali As Single = 0
+                If _RqAli = 1 OrElse _RqAli = 2 Then Ali = _RqAli / 2.0F
+                For I As Integer = 0 To Lines.Length - 1
+                    Dim Sft As Single = (MaxLen - Lens(I)) * Ali
+                    If _RqVirt Then
+                        LPs(I).Transform(New Matrix(1, 0, 0, 1, (Lines.Length - 1 - I) * LH, Sft))
+                    Else
+                        LPs(I).Transform(New Matrix(1, 0, 0, 1, Sft, 0))
+                    End If
+                    GP.AddPath(LPs(I), False)
+                    LPs(I).Dispose()
+                Next
+
+                Dim Bnd As RectangleF = GP.GetBounds
+                ' 縁付は塗りの下に倍の太さで描き、文字の外へ_RqEdgWだけ出す
+                Dim EdgW As Single = _RqEdgW
+                If _RqDrawType = 1 Then EdgW = _RqEdgW * 2
+                Dim Sh As Single = Em / 10                                      ' 影のずれ
+                Dim Box As RectangleF = RectangleF.Inflate(Bnd, Em / 4 + EdgW / 2, Em / 4 + EdgW / 2) ' 枠と背景
+                Dim Pad As Integer = CInt(Em + _RqEdgW * 2) + 4
+                Dim OrgX As Single = Pad - Bnd.X
+                Dim OrgY As Single = Pad - Bnd.Y
+                Dim DrwBMP As Bitmap
+                If _Mes Then
+                    DrwBMP = New Bitmap(CInt(Bnd.Width) + Pad * 2, CInt(Bnd.Height) + Pad * 2)
+                Else
+                    ' _MesureStr leaves out the last drawn column and row, so one is added back.
+                    DrwBMP = New Bitmap(_Rct.Width + 1, _Rct.Height + 1)
+                    OrgX -= _Rct.X
+                    OrgY -= _Rct.Y
+                End If
+                Dim Col1 As Color = _RqFntCol1
+                Dim Col2 As Color = _RqFntCol2
+                If _RqDrawType = 3 Then
+                    ' ウォーターマーク: 透けて見える塗り
+                    Col1 = Color.FromArgb(Col1.A \ 2, Col1)
+                    Col2 = Color.FromArgb(Col2.A \ 2, Col2)
+                End If
+                Using G As Graphics = Graphics.FromImage(DrwBMP),
+                    Br As Brush = If(_RqGrad < 1, CType(New SolidBrush(Col1), Brush), New LinearGradientBrush(Bnd, Col1, Col2, CType(_RqGrad - 1, LinearGradientMode))),
+                    EPn As New Pen(_RqEdgCol, EdgW),
+                    SBr As New SolidBrush(Color.Gray),
+                    SPn As New Pen(Color.Gray, EdgW)
+                    G.SmoothingMode = SmoothingMode.AntiAlias
+                    G.TranslateTransform(OrgX, OrgY)
+                    EPn.LineJoin = LineJoin.Round
+                    SPn.LineJoin = LineJoin.Round
+                    If _RqBack Then
+                        Using BBr As New SolidBrush(_RqStrBakCol)
+                            G.FillRectangle(BBr, Box)
+                        End Using
+                    End If
+                    If _RqBox Then
+                        Using BPn As New Pen(_RqBoxCol, 2)
+                            G.DrawRectangle(BPn, Box.X, Box.Y, Box.Width, Box.Height)
+                        End Using
+                    End If
+                    ' 描画タイプ 0:通常 1:縁付 2:縁のみ 3:ウォーターマーク
+                    Dim Drw As Action(Of Brush, Pen) = Sub(B As Brush, P As Pen)
+                                                           Select Case _RqDrawType
+                                                               Case 1
+                                                                   G.DrawPath(P, GP)
+                                                                   G.FillPath(B, GP)
+                                                               Case 2
+                                                                   G.DrawPath(P, GP)
+                                                               Case Else
+                                                                   G.FillPath(B, GP)
+                                                           End Select
+                                                       End Sub
+                    If _RqShadow Then
+                        G.TranslateTransform(Sh, Sh)
+                        Drw(SBr, SPn)
+                        G.TranslateTransform(-Sh, -Sh)
+                    End If
+                    Drw(Br, EPn)
+                End Using
+                If _Mes Then
+                    _Rct = _MesureStr(DrwBMP, _ItmNo)
+                    ' 何も描かれなければNothingを返し、次の描画はしない
+                    If _Rct.Width < 0 Then Return Nothing
+                End If
+                StrBMP = DrwBMP
+            End Using
         Catch ex As Exception
             _LogOut(ex)
         End Try

@@ -763,6 +763,80 @@ Partial Module Module1
         Return _DstBMP
 
     End Function
+    Public Sub _MakeTxt()
+
+        Try
+            With _FormMain
+                If _RqStr = "" Then
+                    _TxtBMP = Nothing
+                Else
+                    _TxtBMP = _BMPEx._GetStrBMP(_RqStr, 0)
+                End If
+                ' 描く文字が無ければ文字レイヤーを消す
+                If _TxtBMP Is Nothing Then
+                    _RotTxtBMP = Nothing
+                    ._PBSrc(._PB3, Nothing)
+                Else
+                    ' 対角線の正方形の中心で回し、描かれた範囲だけを切り出す
+                    Dim _W As Integer = _TxtBMP.Width
+                    Dim _H As Integer = _TxtBMP.Height
+                    Dim _Dia As Integer = CInt(Math.Ceiling(Math.Sqrt(_W * _W + _H * _H))) + 2
+                    Using _TrnBMP As New Bitmap(_Dia, _Dia)
+                        Using _g As Graphics = Graphics.FromImage(_TrnBMP)
+                            _g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                            _g.TranslateTransform(_Dia \ 2, _Dia \ 2)
+                            _g.RotateTransform(_RotDegT)
+                            _g.DrawImage(_TxtBMP, -(_W \ 2), -(_H \ 2), _W, _H)
+                        End Using
+                        ' _MesureStr leaves out the last drawn column and row, so one is added back.
+                        Dim _Rct As Rectangle = _BMPEx._MesureStr(_TrnBMP, 0)
+                        _RotTxtBMP = _TrnBMP.Clone(New Rectangle(_Rct.X, _Rct.Y, _Rct.Width + 1, _Rct.Height + 1), PixelFormat.Format32bppArgb)
+                    End Using
+                    ._PBSrc(._PB3, _RotTxtBMP)
+                End If
+            End With
+            _MrgBMP()
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _UD_Txt_Work(ByVal _UD As OzUD.OzUD)
+
+        Try
+            Dim _Val As Integer = CInt(_UD.Value)
+            Select Case _UD.Name
+                Case "_UD_EdgWid"
+                    _RqEdgW = _Val
+                    _MakeTxt()
+                Case "_UD_FontSize"
+                    _RqFntSiz = _Val
+                    ' 書体と太字・斜体はそのままで大きさだけ作り直す
+                    If _RqFont Is Nothing = False Then
+                        _RqFont = New Font(_RqFont.FontFamily, _RqFntSiz, _RqFont.Style)
+                    End If
+                    _MakeTxt()
+                Case "_UD_RotDeg3"
+                    _RotDegT = _Val
+                    _MakeTxt()
+                Case "_UD_LocX3"
+                    _MrgLoc3.X = _Val
+                    _MrgBMP()
+                Case "_UD_LocY3"
+                    _MrgLoc3.Y = _Val
+                    _MrgBMP()
+                Case "_UD_Zoom3"
+                    _Zm3 = _Val
+                    _MrgBMP()
+                Case "_UD_Opa3"
+                    _Opa3 = _Val
+                    _MrgBMP()
+            End Select
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
     Public Sub _LogOut(ByVal _OutEx As Exception)
 
         Debug.WriteLine(_OutEx.ToString)
