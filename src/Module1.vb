@@ -451,6 +451,126 @@ Partial Module Module1
         End Try
 
     End Sub
+    Public Sub _ReadIni()
+
+        Try
+            ' Reads the key=value lines that _WrtIni writes, up to "WriteText=". Only the first "="
+            ' splits a line, so a file name may hold one. Every line after "WriteText=" belongs to
+            ' the text, which is joined again with CrLf.
+            Dim _Ini As New Dictionary(Of String, String)
+            Dim _Txt As New List(Of String)
+            If File.Exists(_StrUp & "\WelmeLio.txt") = True Then
+                Dim _InTxt As Boolean = False
+                For Each _Line As String In File.ReadAllLines(_StrUp & "\WelmeLio.txt", System.Text.Encoding.GetEncoding(932))
+                    If _InTxt = True Then
+                        _Txt.Add(_Line)
+                    ElseIf _Line = "WriteText=" Then
+                        _InTxt = True
+                    ElseIf _Line.IndexOf("=") > 0 Then
+                        _Ini(_Line.Substring(0, _Line.IndexOf("="))) = _Line.Substring(_Line.IndexOf("=") + 1)
+                    End If
+                Next
+            End If
+            ' A missing file or key gives the value the designer sets on the control, so every
+            ' up-down _SetCtrl sets stays in its range. Combo boxes take their first item, and the
+            ' window keeps the bounds Me_Load gave it.
+            Dim _Str As Func(Of String, String) = Function(_Key) If(_Ini.ContainsKey(_Key), _Ini(_Key), "")
+            Dim _Int As Func(Of String, Integer, Integer) = Function(_Key, _Def) If(_Ini.ContainsKey(_Key), CInt(_Ini(_Key)), _Def)
+            Dim _Bool As Func(Of String, Boolean) = Function(_Key) _Ini.ContainsKey(_Key) AndAlso CBool(_Ini(_Key))
+            Dim _Col As Func(Of String, Color, Color) = Function(_Key, _Def) If(_Ini.ContainsKey(_Key), Color.FromArgb(CInt(_Ini(_Key))), _Def)
+            Dim _Pnt As Func(Of String, Point) = Function(_Key) If(_Ini.ContainsKey(_Key), New Point(CInt(_Ini(_Key).Split(","c)(0)), CInt(_Ini(_Key).Split(","c)(1))), Point.Empty)
+            Dim _Rct As Func(Of String, Rectangle, Rectangle) =
+                Function(_Key, _Def)
+                    If _Ini.ContainsKey(_Key) = False Then Return _Def
+                    Dim _V() As String = _Ini(_Key).Split(","c)
+                    Return New Rectangle(CInt(_V(0)), CInt(_V(1)), CInt(_V(2)), CInt(_V(3)))
+                End Function
+            _FormBnd = _Rct("FormBounds", _FormBnd)
+            '-----------------------------------------------------------------------------------
+            _SrcIdx1 = _Int("SourceType1", 0)
+            _File1 = _Str("SourceFile1")
+            _ColIdx1 = _Int("ColorType1", 0)
+            _FileAtr1._UseTransCol = _Bool("UseTransColor1")
+            _FileAtr1._TrnsCol = _Col("TransColor1", Color.Black)
+            _FileAtr1._UseGrySclCol = _Bool("UseGrayScale1")
+            _FileAtr1._GrySclCol = _Col("GrayScaleColor1", Color.Black)
+            _FileAtr1._UseMonoCol = _Bool("UseMonoColor1")
+            _FileAtr1._MonoCol = _Col("MonoColor1", Color.Black)
+            _FileAtr1._UseBlnkCol = _Bool("UseBlankColor1")
+            _FileAtr1._BlnkCol = _Col("BlankColor1", Color.Black)
+            _ClpIdx1 = _Int("TrimType1", 0)
+            _TrimBnd1 = _Rct("TrimBounds1", Rectangle.Empty)
+            _Dia1 = _Int("InternalDia1", 36)
+            _RotIdx1 = _Int("RotationType1", 0)
+            _RotDeg1 = _Int("RotationDeg1", 0)
+            _RotClp1 = _Int("RotationClipDeg1", 0)
+            _RqAsp1 = _Bool("KeepAspect1")
+            _Opa1 = _Int("Opacity1", 100)
+            _Zm1 = _Int("Zoom1", 100)
+            _MrgLoc1 = _Pnt("MergeLoc1")
+            '-----------------------------------------------------------------------------------
+            _SrcIdx2 = _Int("SourceType2", 0)
+            _File2 = _Str("SourceFile2")
+            _ColIdx2 = _Int("ColorType2", 0)
+            _FileAtr2._UseTransCol = _Bool("UseTransColor2")
+            _FileAtr2._TrnsCol = _Col("TransColor2", Color.Black)
+            _FileAtr2._UseGrySclCol = _Bool("UseGrayScale2")
+            _FileAtr2._GrySclCol = _Col("GrayScaleColor2", Color.Black)
+            _FileAtr2._UseMonoCol = _Bool("UseMonoColor2")
+            _FileAtr2._MonoCol = _Col("MonoColor2", Color.Black)
+            _FileAtr2._UseBlnkCol = _Bool("UseBlankColor2")
+            _FileAtr2._BlnkCol = _Col("BlankColor2", Color.Black)
+            _ClpIdx2 = _Int("TrimType2", 0)
+            _TrimBnd2 = _Rct("TrimBounds2", Rectangle.Empty)
+            _Dia2 = _Int("InternalDia2", 36)
+            _RotIdx2 = _Int("RotationType2", 0)
+            _RotDeg2 = _Int("RotationDeg2", 0)
+            _RotClp2 = _Int("RotationClipDeg2", 0)
+            _RqAsp2 = _Bool("KeepAspect2")
+            _Opa2 = _Int("Opacity2", 100)
+            _Zm2 = _Int("Zoom2", 100)
+            _MrgLoc2 = _Pnt("MergeLoc2")
+            '-----------------------------------------------------------------------------------
+            _RqDrawType = _Int("DrawType", 0)
+            _RqBoxCol = _Col("BoxColor", Color.FromArgb(0, 64, 0))
+            _RqFntCol1 = _Col("FontColor1", Color.Black)
+            _RqFntCol2 = _Col("FontColor2", Color.Black)
+            _RqEdgCol = _Col("EdgeColor", Color.FromArgb(0, 0, 192))
+            _RqStrBakCol = _Col("TextBackColor", Color.White)
+            _RqEdgW = _Int("EdgeWidth", 3)
+            _RqFntSiz = _Int("FontSize", 40)
+            _RotDegT = _Int("TextRotationDeg", 0)
+            _RqFontIdx = _Int("Font", 0)
+            _RqBold = _Bool("Bold")
+            _RqShadow = _Bool("Shadow")
+            _RqVirt = _Bool("Virtical")
+            _RqIta = _Bool("Italic")
+            _RqBox = _Bool("Box")
+            _RqBack = _Bool("Back")
+            _RqGrad = _Int("Gradation", 0)
+            _RqAli = _Int("Align", 0)
+            _Opa3 = _Int("OpacityText", 100)
+            _Zm3 = _Int("Zoom3", 100)
+            _MrgLoc3 = _Pnt("MergeLoc3")
+            '-----------------------------------------------------------------------------------
+            _File4 = _Str("OutFile")
+            _RqOutFmt = _Int("OutputType", 0)
+            _RqCmbiType = _Int("CombineType", 0)
+            _RqOutW = _Int("OutWidth", 1000)
+            _RqOutH = _Int("OutHeight", 1000)
+            _RqWrtQty = _Int("Quality", 85)
+            _RqOutBackCol = _Col("BackColor", Color.White)
+            '-----------------------------------------------------------------------------------
+            _RqStr = String.Join(ControlChars.CrLf, _Txt)
+            ' The controls belong to the form's thread. _IniDone is raised only after they are
+            ' all set, so the handlers that wait for it ignore the events the restore raises.
+            _FormMain.Invoke(New _Dlg(AddressOf _FormMain._SetCtrl))
+            _IniDone = True
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
     Public Sub _PolyIni()
 
         Try
