@@ -84,7 +84,7 @@ Partial Public Class FormMain
       End If
       ' _Sa is an Integer used as a flag, and any nonzero value counts as True.
       If _Sa Then
-        _TB_File4.Text = Path.GetDirectoryName(_TB_File4.Text) & "\" & _
+        _TB_File4.Text = Path.GetDirectoryName(_TB_File4.Text) & Path.DirectorySeparatorChar & _
                          Path.GetFileNameWithoutExtension(_TB_File4.Text)
         Select Case _RqOutFmt
           Case 0 : _TB_File4.Text &= ".jpg"
@@ -250,7 +250,7 @@ Partial Public Class FormMain
              _TB_File2.Text <> "*" AndAlso _
              _TB_File2.Text <> "#" AndAlso _
              _TB_File2.Text <> "%" Then
-            _Fn = _CurDir & "\" & _
+            _Fn = _CurDir & Path.DirectorySeparatorChar & _
                   Path.GetFileNameWithoutExtension(_TB_File1.Text) & _
                   "_" & _
                   Path.GetFileNameWithoutExtension(_TB_File2.Text)
@@ -507,6 +507,20 @@ Partial Public Class FormMain
   End Sub
 #End Region
 #Region " タイマー処理 "
+
+  ' 出力画像クリック
+  '
+  Private Sub _PB4_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) _
+      Handles _PB4.MouseDown
+    Try
+      ' The pressed point is kept and the timer armed. A drag's OzSelectedRectangleChanged stops
+      ' the timer again, so only a click reaches _Tim_Pnt_Tick.
+      _LocPnt = e.Location
+      _Tim_Pnt.Start()
+    Catch _e As Exception
+      _LogOut(_e)
+    End Try
+  End Sub
 
   ' ドロップ座標取得
   '

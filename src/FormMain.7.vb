@@ -213,7 +213,7 @@ Partial Public Class FormMain
                 ' Example: first "pics\a.jpg", second "b.png", format index 3 gives
                 ' "pics\a_b.png".
                 _File4 = System.IO.Path.GetDirectoryName(_TB_File1.Text) &
-                    "\" & System.IO.Path.GetFileNameWithoutExtension(_TB_File1.Text) &
+                    System.IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileNameWithoutExtension(_TB_File1.Text) &
                     "_" & System.IO.Path.GetFileNameWithoutExtension(_TB_File2.Text)
                 ' An index outside 0 to 3 leaves the name without an extension.
                 Select Case _CbBx_OutFmt.SelectedIndex

@@ -343,9 +343,10 @@ Partial Module Module1
         Try
             ' The name has one-second resolution, so two fixes within the same second write to the
             ' same file. Putting the path into _TB_File1 makes the merged result the new first
-            ' source.
-            Dim _OutFileFullName As String = _StrUp & "\Temp\" &
-                Now.ToString("yyyyMMddHHmmss") & ".bmp"
+            ' source. The path takes the system's separator, because the image is saved by native
+            ' code that maps no "\" (Mono).
+            Dim _OutFileFullName As String = Path.Combine(_StrUp, "Temp",
+                Now.ToString("yyyyMMddHHmmss") & ".bmp")
             _OutBMP.Save(_OutFileFullName, Imaging.ImageFormat.Bmp)
             _FormMain._TB_File1.Text = _OutFileFullName
 
@@ -856,6 +857,96 @@ Partial Module Module1
     Public _Q_PB As New Queue(Of Integer)
     Public _LockObj1 As New Object
     Public _LockObj2 As New Object
+    Public Sub _MrgBMP()
+
+        Try
+            ' _SetImg can run off the form thread. The merge then runs on the form thread through
+            ' Invoke, because it writes to the output tab's controls.
+            If _FormMain.InvokeRequired Then
+                _FormMain.Invoke(New _Dlg(AddressOf _MrgBMP))
+                Exit Sub
+            End If
+            ' Layers 0 and 1 are images 1 and 2, layer 2 is the text. An image takes part when it
+            ' has a file name and a clip image, as the move boxes require; the text when there is
+            ' text. Without any image there is nothing to merge.
+            Dim _Img() As Bitmap = {_FileAtr1._ClipImg, _FileAtr2._ClipImg, _RotTxtBMP}
+            Dim _Use() As Boolean = {_FileAtr1._FileName <> "" AndAlso _Img(0) IsNot Nothing,
+                                     _FileAtr2._FileName <> "" AndAlso _Img(1) IsNot Nothing,
+                                     _RqStr <> "" AndAlso _Img(2) IsNot Nothing}
+            If _Use(0) = False AndAlso _Use(1) = False Then Exit Sub
+            Dim _Zm() As Integer = {_FileAtr1._Zoom, _FileAtr2._Zoom, _Zm3}
+            Dim _Opa() As Integer = {_FileAtr1._Opa, _FileAtr2._Opa, _Opa3}
+            Dim _Loc() As Point = {_FileAtr1._MrgLoc, _FileAtr2._MrgLoc, _MrgLoc3}
+            Dim _Rct(2) As Rectangle
+            For i As Integer = 0 To 2
+                ' Zoom and opacity are percentages. They are 0 until the settings are read, and
+                ' then the designer's 100 stands in. A 400x300 image at zoom 50 is drawn 200x150.
+                If _Zm(i) = 0 Then _Zm(i) = 100
+                If _Opa(i) = 0 Then _Opa(i) = 100
+                If _Use(i) = True Then
+                    _Rct(i).Size = New Size(CInt(_Img(i).Width * _Zm(i) / 100), CInt(_Img(i).Height * _Zm(i) / 100))
+                End If
+            Next
+            ' 0 2を右に結合, 1 2を下に結合, 2 2を重ねる, 3 2を左に結合, 4 2を上に結合, 5 1を重ねる.
+            ' Both overlay types leave both images at 0,0. A missing image has no size, so the
+            ' other one stays at 0,0.
+            Select Case _RqCmbiType
+                Case 0
+                    _Rct(1).X = _Rct(0).Width
+                Case 1
+                    _Rct(1).Y = _Rct(0).Height
+                Case 3
+                    _Rct(0).X = _Rct(1).Width
+                Case 4
+                    _Rct(0).Y = _Rct(1).Height
+            End Select
+            ' Each layer is then moved by its X, Y. The canvas holds the placed images and the
+            ' point 0,0, so a move to the left or up widens it. The text is drawn over the images
+            ' and is cut off at the canvas edge.
+            Dim _Cnv As Rectangle = Rectangle.Empty
+            For i As Integer = 0 To 2
+                _Rct(i).Offset(_Loc(i))
+                If i < 2 AndAlso _Use(i) = True Then
+                    _Cnv = Rectangle.Union(_Cnv, _Rct(i))
+                End If
+            Next
+            _OutBMP = New Bitmap(_Cnv.Width, _Cnv.Height)
+            Using _g As Graphics = Graphics.FromImage(_OutBMP)
+                _g.Clear(_RqOutBackCol)
+                _g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                ' Image 2 is drawn over image 1, except for 1を重ねる. The text comes last.
+                Dim _Ord() As Integer = {0, 1, 2}
+                If _RqCmbiType = 5 Then
+                    _Ord = New Integer() {1, 0, 2}
+                End If
+                For Each i As Integer In _Ord
+                    If _Use(i) = True Then
+                        ' The opacity scales the alpha channel: 100 is opaque.
+                        Dim _OpaCM As New ColorMatrix
+                        _OpaCM.Matrix33 = _Opa(i) / 100.0F
+                        Using _OpaIA As New ImageAttributes
+                            _OpaIA.SetColorMatrix(_OpaCM)
+                            _Rct(i).Offset(-_Cnv.X, -_Cnv.Y)
+                            _g.DrawImage(_Img(i), _Rct(i), 0, 0, _Img(i).Width, _Img(i).Height, GraphicsUnit.Pixel, _OpaIA)
+                        End Using
+                    End If
+                Next
+            End Using
+            _RqOutW = _OutBMP.Width
+            _RqOutH = _OutBMP.Height
+            With _FormMain
+                ' The size boxes keep to their own range (10 to 9999); _RqOutW and _RqOutH hold
+                ' the real size.
+                ._UD_OutW.Value = Math.Min(Math.Max(_RqOutW, ._UD_OutW.Minimum), ._UD_OutW.Maximum)
+                ._UD_OutH.Value = Math.Min(Math.Max(_RqOutH, ._UD_OutH.Minimum), ._UD_OutH.Maximum)
+                ._PBSrc(._PB4, _OutBMP)
+                ._DspMrgSize()
+            End With
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
     Public Sub _Wrt()
         Try
             Dim _FamilyNames As Microsoft.Win32.RegistryKey
