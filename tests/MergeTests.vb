@@ -15,6 +15,7 @@ Public Class MergeTests
                 _FileAtr2._FileName = "blue" : _FileAtr2._ClipImg = _Solid(20, 50, Color.Blue)
                 _FileAtr1._Zoom = 100 : _FileAtr1._Opa = 100 : _FileAtr1._MrgLoc = Point.Empty
                 _FileAtr2._Zoom = 100 : _FileAtr2._Opa = 100 : _FileAtr2._MrgLoc = Point.Empty
+                _FileAtr1._OrgSize = New Size(40, 30) : _FileAtr2._OrgSize = New Size(20, 50)
                 _RqStr = ""
                 _RqOutBackCol = Color.White
                 _FormMain._CbBx_CmbiType.SelectedIndex = -1
@@ -77,6 +78,41 @@ Public Class MergeTests
             End Sub)
         Assert.Equal(New Size(40, 50), _UI(Function() _OutBMP.Size))
         Assert.Equal(Color.Red.ToArgb, _Px(30, 5))
+    End Sub
+
+    <Fact>
+    Public Sub ABoxDrawnOnTheOutputPictureMovesAndZoomsTheLayer()
+        _Set(0)
+        _UI(Sub()
+                _FormMain._TC.SelectedIndex = 3
+                _FormMain._ChkB_Move2.Checked = True
+                _FormMain._PB4.OzSelectedRectangle = New Rectangle(10, 5, 10, 25)
+            End Sub)
+        ' zoom 10/20 = 50 %, image 2 moved by 10, 5 from its place right of image 1
+        Assert.Equal(50, _UI(Function() CInt(_FormMain._UD_Zoom2.Value)))
+        Assert.False(_UI(Function() _FormMain._ChkB_Move2.Checked))
+        Assert.Equal(New Size(60, 30), _UI(Function() _OutBMP.Size))
+        Assert.Equal(Color.Blue.ToArgb, _Px(55, 10))
+        Assert.Equal(Color.White.ToArgb, _Px(45, 10))
+    End Sub
+
+    <Fact>
+    Public Sub AClickOnTheOutputPicturePlacesTheLayerThere()
+        _Set(2)
+        Dim _Exp As Point = _UI(Function()
+                                    _FormMain._TC.SelectedIndex = 3
+                                    _FormMain._ChkB_Move1.Checked = True
+                                    Dim _PB As OzPB = _FormMain._PB4
+                                    Dim _At As New Point(_PB.OzSpaceLeft + 30, _PB.OzSpaceTop + 20)
+                                    GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                        Invoke(_PB, {New MouseEventArgs(MouseButtons.Left, 1, _At.X, _At.Y, 0)})
+                                    Return New Point(CInt(Math.Round(30 / _PB.OzCurrentScale)), CInt(Math.Round(20 / _PB.OzCurrentScale)))
+                                End Function)
+        ' _Tim_Pnt ticks after 1 s
+        Threading.Thread.Sleep(1600)
+        Assert.False(_UI(Function() _FormMain._ChkB_Move1.Checked))
+        Assert.Equal(_Exp.X, _UI(Function() CInt(_FormMain._UD_LocX1.Value)))
+        Assert.Equal(New Size(40 + _Exp.X, 30 + _Exp.Y), _UI(Function() _OutBMP.Size))
     End Sub
 
     <Fact>
