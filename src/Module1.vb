@@ -343,9 +343,10 @@ Partial Module Module1
         Try
             ' The name has one-second resolution, so two fixes within the same second write to the
             ' same file. Putting the path into _TB_File1 makes the merged result the new first
-            ' source.
-            Dim _OutFileFullName As String = _StrUp & "\Temp\" &
-                Now.ToString("yyyyMMddHHmmss") & ".bmp"
+            ' source. The path takes the system's separator, because the image is saved by native
+            ' code that maps no "\" (Mono).
+            Dim _OutFileFullName As String = Path.Combine(_StrUp, "Temp",
+                Now.ToString("yyyyMMddHHmmss") & ".bmp")
             _OutBMP.Save(_OutFileFullName, Imaging.ImageFormat.Bmp)
             _FormMain._TB_File1.Text = _OutFileFullName
 
@@ -446,6 +447,126 @@ Partial Module Module1
                 _sw.WriteLine("WriteText=")
                 _sw.WriteLine(_RqStr)
             End Using
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _ReadIni()
+
+        Try
+            ' Reads the key=value lines that _WrtIni writes, up to "WriteText=". Only the first "="
+            ' splits a line, so a file name may hold one. Every line after "WriteText=" belongs to
+            ' the text, which is joined again with CrLf.
+            Dim _Ini As New Dictionary(Of String, String)
+            Dim _Txt As New List(Of String)
+            If File.Exists(_StrUp & "\WelmeLio.txt") = True Then
+                Dim _InTxt As Boolean = False
+                For Each _Line As String In File.ReadAllLines(_StrUp & "\WelmeLio.txt", System.Text.Encoding.GetEncoding(932))
+                    If _InTxt = True Then
+                        _Txt.Add(_Line)
+                    ElseIf _Line = "WriteText=" Then
+                        _InTxt = True
+                    ElseIf _Line.IndexOf("=") > 0 Then
+                        _Ini(_Line.Substring(0, _Line.IndexOf("="))) = _Line.Substring(_Line.IndexOf("=") + 1)
+                    End If
+                Next
+            End If
+            ' A missing file or key gives the value the designer sets on the control, so every
+            ' up-down _SetCtrl sets stays in its range. Combo boxes take their first item, and the
+            ' window keeps the bounds Me_Load gave it.
+            Dim _Str As Func(Of String, String) = Function(_Key) If(_Ini.ContainsKey(_Key), _Ini(_Key), "")
+            Dim _Int As Func(Of String, Integer, Integer) = Function(_Key, _Def) If(_Ini.ContainsKey(_Key), CInt(_Ini(_Key)), _Def)
+            Dim _Bool As Func(Of String, Boolean) = Function(_Key) _Ini.ContainsKey(_Key) AndAlso CBool(_Ini(_Key))
+            Dim _Col As Func(Of String, Color, Color) = Function(_Key, _Def) If(_Ini.ContainsKey(_Key), Color.FromArgb(CInt(_Ini(_Key))), _Def)
+            Dim _Pnt As Func(Of String, Point) = Function(_Key) If(_Ini.ContainsKey(_Key), New Point(CInt(_Ini(_Key).Split(","c)(0)), CInt(_Ini(_Key).Split(","c)(1))), Point.Empty)
+            Dim _Rct As Func(Of String, Rectangle, Rectangle) =
+                Function(_Key, _Def)
+                    If _Ini.ContainsKey(_Key) = False Then Return _Def
+                    Dim _V() As String = _Ini(_Key).Split(","c)
+                    Return New Rectangle(CInt(_V(0)), CInt(_V(1)), CInt(_V(2)), CInt(_V(3)))
+                End Function
+            _FormBnd = _Rct("FormBounds", _FormBnd)
+            '-----------------------------------------------------------------------------------
+            _SrcIdx1 = _Int("SourceType1", 0)
+            _File1 = _Str("SourceFile1")
+            _ColIdx1 = _Int("ColorType1", 0)
+            _FileAtr1._UseTransCol = _Bool("UseTransColor1")
+            _FileAtr1._TrnsCol = _Col("TransColor1", Color.Black)
+            _FileAtr1._UseGrySclCol = _Bool("UseGrayScale1")
+            _FileAtr1._GrySclCol = _Col("GrayScaleColor1", Color.Black)
+            _FileAtr1._UseMonoCol = _Bool("UseMonoColor1")
+            _FileAtr1._MonoCol = _Col("MonoColor1", Color.Black)
+            _FileAtr1._UseBlnkCol = _Bool("UseBlankColor1")
+            _FileAtr1._BlnkCol = _Col("BlankColor1", Color.Black)
+            _ClpIdx1 = _Int("TrimType1", 0)
+            _TrimBnd1 = _Rct("TrimBounds1", Rectangle.Empty)
+            _Dia1 = _Int("InternalDia1", 36)
+            _RotIdx1 = _Int("RotationType1", 0)
+            _RotDeg1 = _Int("RotationDeg1", 0)
+            _RotClp1 = _Int("RotationClipDeg1", 0)
+            _RqAsp1 = _Bool("KeepAspect1")
+            _Opa1 = _Int("Opacity1", 100)
+            _Zm1 = _Int("Zoom1", 100)
+            _MrgLoc1 = _Pnt("MergeLoc1")
+            '-----------------------------------------------------------------------------------
+            _SrcIdx2 = _Int("SourceType2", 0)
+            _File2 = _Str("SourceFile2")
+            _ColIdx2 = _Int("ColorType2", 0)
+            _FileAtr2._UseTransCol = _Bool("UseTransColor2")
+            _FileAtr2._TrnsCol = _Col("TransColor2", Color.Black)
+            _FileAtr2._UseGrySclCol = _Bool("UseGrayScale2")
+            _FileAtr2._GrySclCol = _Col("GrayScaleColor2", Color.Black)
+            _FileAtr2._UseMonoCol = _Bool("UseMonoColor2")
+            _FileAtr2._MonoCol = _Col("MonoColor2", Color.Black)
+            _FileAtr2._UseBlnkCol = _Bool("UseBlankColor2")
+            _FileAtr2._BlnkCol = _Col("BlankColor2", Color.Black)
+            _ClpIdx2 = _Int("TrimType2", 0)
+            _TrimBnd2 = _Rct("TrimBounds2", Rectangle.Empty)
+            _Dia2 = _Int("InternalDia2", 36)
+            _RotIdx2 = _Int("RotationType2", 0)
+            _RotDeg2 = _Int("RotationDeg2", 0)
+            _RotClp2 = _Int("RotationClipDeg2", 0)
+            _RqAsp2 = _Bool("KeepAspect2")
+            _Opa2 = _Int("Opacity2", 100)
+            _Zm2 = _Int("Zoom2", 100)
+            _MrgLoc2 = _Pnt("MergeLoc2")
+            '-----------------------------------------------------------------------------------
+            _RqDrawType = _Int("DrawType", 0)
+            _RqBoxCol = _Col("BoxColor", Color.FromArgb(0, 64, 0))
+            _RqFntCol1 = _Col("FontColor1", Color.Black)
+            _RqFntCol2 = _Col("FontColor2", Color.Black)
+            _RqEdgCol = _Col("EdgeColor", Color.FromArgb(0, 0, 192))
+            _RqStrBakCol = _Col("TextBackColor", Color.White)
+            _RqEdgW = _Int("EdgeWidth", 3)
+            _RqFntSiz = _Int("FontSize", 40)
+            _RotDegT = _Int("TextRotationDeg", 0)
+            _RqFontIdx = _Int("Font", 0)
+            _RqBold = _Bool("Bold")
+            _RqShadow = _Bool("Shadow")
+            _RqVirt = _Bool("Virtical")
+            _RqIta = _Bool("Italic")
+            _RqBox = _Bool("Box")
+            _RqBack = _Bool("Back")
+            _RqGrad = _Int("Gradation", 0)
+            _RqAli = _Int("Align", 0)
+            _Opa3 = _Int("OpacityText", 100)
+            _Zm3 = _Int("Zoom3", 100)
+            _MrgLoc3 = _Pnt("MergeLoc3")
+            '-----------------------------------------------------------------------------------
+            _File4 = _Str("OutFile")
+            _RqOutFmt = _Int("OutputType", 0)
+            _RqCmbiType = _Int("CombineType", 0)
+            _RqOutW = _Int("OutWidth", 1000)
+            _RqOutH = _Int("OutHeight", 1000)
+            _RqWrtQty = _Int("Quality", 85)
+            _RqOutBackCol = _Col("BackColor", Color.White)
+            '-----------------------------------------------------------------------------------
+            _RqStr = String.Join(ControlChars.CrLf, _Txt)
+            ' The controls belong to the form's thread. _IniDone is raised only after they are
+            ' all set, so the handlers that wait for it ignore the events the restore raises.
+            _FormMain.Invoke(New _Dlg(AddressOf _FormMain._SetCtrl))
+            _IniDone = True
         Catch ex As Exception
             _LogOut(ex)
         End Try
@@ -1236,6 +1357,80 @@ Partial Module Module1
         Return _DstBMP
 
     End Function
+    Public Sub _MakeTxt()
+
+        Try
+            With _FormMain
+                If _RqStr = "" Then
+                    _TxtBMP = Nothing
+                Else
+                    _TxtBMP = _BMPEx._GetStrBMP(_RqStr, 0)
+                End If
+                ' 描く文字が無ければ文字レイヤーを消す
+                If _TxtBMP Is Nothing Then
+                    _RotTxtBMP = Nothing
+                    ._PBSrc(._PB3, Nothing)
+                Else
+                    ' 対角線の正方形の中心で回し、描かれた範囲だけを切り出す
+                    Dim _W As Integer = _TxtBMP.Width
+                    Dim _H As Integer = _TxtBMP.Height
+                    Dim _Dia As Integer = CInt(Math.Ceiling(Math.Sqrt(_W * _W + _H * _H))) + 2
+                    Using _TrnBMP As New Bitmap(_Dia, _Dia)
+                        Using _g As Graphics = Graphics.FromImage(_TrnBMP)
+                            _g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                            _g.TranslateTransform(_Dia \ 2, _Dia \ 2)
+                            _g.RotateTransform(_RotDegT)
+                            _g.DrawImage(_TxtBMP, -(_W \ 2), -(_H \ 2), _W, _H)
+                        End Using
+                        ' _MesureStr leaves out the last drawn column and row, so one is added back.
+                        Dim _Rct As Rectangle = _BMPEx._MesureStr(_TrnBMP, 0)
+                        _RotTxtBMP = _TrnBMP.Clone(New Rectangle(_Rct.X, _Rct.Y, _Rct.Width + 1, _Rct.Height + 1), PixelFormat.Format32bppArgb)
+                    End Using
+                    ._PBSrc(._PB3, _RotTxtBMP)
+                End If
+            End With
+            _MrgBMP()
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
+    Public Sub _UD_Txt_Work(ByVal _UD As OzUD.OzUD)
+
+        Try
+            Dim _Val As Integer = CInt(_UD.Value)
+            Select Case _UD.Name
+                Case "_UD_EdgWid"
+                    _RqEdgW = _Val
+                    _MakeTxt()
+                Case "_UD_FontSize"
+                    _RqFntSiz = _Val
+                    ' 書体と太字・斜体はそのままで大きさだけ作り直す
+                    If _RqFont Is Nothing = False Then
+                        _RqFont = New Font(_RqFont.FontFamily, _RqFntSiz, _RqFont.Style)
+                    End If
+                    _MakeTxt()
+                Case "_UD_RotDeg3"
+                    _RotDegT = _Val
+                    _MakeTxt()
+                Case "_UD_LocX3"
+                    _MrgLoc3.X = _Val
+                    _MrgBMP()
+                Case "_UD_LocY3"
+                    _MrgLoc3.Y = _Val
+                    _MrgBMP()
+                Case "_UD_Zoom3"
+                    _Zm3 = _Val
+                    _MrgBMP()
+                Case "_UD_Opa3"
+                    _Opa3 = _Val
+                    _MrgBMP()
+            End Select
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
     Public Sub _LogOut(ByVal _OutEx As Exception)
 
         Debug.WriteLine(_OutEx.ToString)
@@ -1329,6 +1524,96 @@ Partial Module Module1
     Public _Q_PB As New Queue(Of Integer)
     Public _LockObj1 As New Object
     Public _LockObj2 As New Object
+    Public Sub _MrgBMP()
+
+        Try
+            ' _SetImg can run off the form thread. The merge then runs on the form thread through
+            ' Invoke, because it writes to the output tab's controls.
+            If _FormMain.InvokeRequired Then
+                _FormMain.Invoke(New _Dlg(AddressOf _MrgBMP))
+                Exit Sub
+            End If
+            ' Layers 0 and 1 are images 1 and 2, layer 2 is the text. An image takes part when it
+            ' has a file name and a clip image, as the move boxes require; the text when there is
+            ' text. Without any image there is nothing to merge.
+            Dim _Img() As Bitmap = {_FileAtr1._ClipImg, _FileAtr2._ClipImg, _RotTxtBMP}
+            Dim _Use() As Boolean = {_FileAtr1._FileName <> "" AndAlso _Img(0) IsNot Nothing,
+                                     _FileAtr2._FileName <> "" AndAlso _Img(1) IsNot Nothing,
+                                     _RqStr <> "" AndAlso _Img(2) IsNot Nothing}
+            If _Use(0) = False AndAlso _Use(1) = False Then Exit Sub
+            Dim _Zm() As Integer = {_FileAtr1._Zoom, _FileAtr2._Zoom, _Zm3}
+            Dim _Opa() As Integer = {_FileAtr1._Opa, _FileAtr2._Opa, _Opa3}
+            Dim _Loc() As Point = {_FileAtr1._MrgLoc, _FileAtr2._MrgLoc, _MrgLoc3}
+            Dim _Rct(2) As Rectangle
+            For i As Integer = 0 To 2
+                ' Zoom and opacity are percentages. They are 0 until the settings are read, and
+                ' then the designer's 100 stands in. A 400x300 image at zoom 50 is drawn 200x150.
+                If _Zm(i) = 0 Then _Zm(i) = 100
+                If _Opa(i) = 0 Then _Opa(i) = 100
+                If _Use(i) = True Then
+                    _Rct(i).Size = New Size(CInt(_Img(i).Width * _Zm(i) / 100), CInt(_Img(i).Height * _Zm(i) / 100))
+                End If
+            Next
+            ' 0 2を右に結合, 1 2を下に結合, 2 2を重ねる, 3 2を左に結合, 4 2を上に結合, 5 1を重ねる.
+            ' Both overlay types leave both images at 0,0. A missing image has no size, so the
+            ' other one stays at 0,0.
+            Select Case _RqCmbiType
+                Case 0
+                    _Rct(1).X = _Rct(0).Width
+                Case 1
+                    _Rct(1).Y = _Rct(0).Height
+                Case 3
+                    _Rct(0).X = _Rct(1).Width
+                Case 4
+                    _Rct(0).Y = _Rct(1).Height
+            End Select
+            ' Each layer is then moved by its X, Y. The canvas holds the placed images and the
+            ' point 0,0, so a move to the left or up widens it. The text is drawn over the images
+            ' and is cut off at the canvas edge.
+            Dim _Cnv As Rectangle = Rectangle.Empty
+            For i As Integer = 0 To 2
+                _Rct(i).Offset(_Loc(i))
+                If i < 2 AndAlso _Use(i) = True Then
+                    _Cnv = Rectangle.Union(_Cnv, _Rct(i))
+                End If
+            Next
+            _OutBMP = New Bitmap(_Cnv.Width, _Cnv.Height)
+            Using _g As Graphics = Graphics.FromImage(_OutBMP)
+                _g.Clear(_RqOutBackCol)
+                _g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                ' Image 2 is drawn over image 1, except for 1を重ねる. The text comes last.
+                Dim _Ord() As Integer = {0, 1, 2}
+                If _RqCmbiType = 5 Then
+                    _Ord = New Integer() {1, 0, 2}
+                End If
+                For Each i As Integer In _Ord
+                    If _Use(i) = True Then
+                        ' The opacity scales the alpha channel: 100 is opaque.
+                        Dim _OpaCM As New ColorMatrix
+                        _OpaCM.Matrix33 = _Opa(i) / 100.0F
+                        Using _OpaIA As New ImageAttributes
+                            _OpaIA.SetColorMatrix(_OpaCM)
+                            _Rct(i).Offset(-_Cnv.X, -_Cnv.Y)
+                            _g.DrawImage(_Img(i), _Rct(i), 0, 0, _Img(i).Width, _Img(i).Height, GraphicsUnit.Pixel, _OpaIA)
+                        End Using
+                    End If
+                Next
+            End Using
+            _RqOutW = _OutBMP.Width
+            _RqOutH = _OutBMP.Height
+            With _FormMain
+                ' The size boxes keep to their own range (10 to 9999); _RqOutW and _RqOutH hold
+                ' the real size.
+                ._UD_OutW.Value = Math.Min(Math.Max(_RqOutW, ._UD_OutW.Minimum), ._UD_OutW.Maximum)
+                ._UD_OutH.Value = Math.Min(Math.Max(_RqOutH, ._UD_OutH.Minimum), ._UD_OutH.Maximum)
+                ._PBSrc(._PB4, _OutBMP)
+                ._DspMrgSize()
+            End With
+        Catch ex As Exception
+            _LogOut(ex)
+        End Try
+
+    End Sub
     Public Sub _Wrt()
         Try
             Dim _FamilyNames As Microsoft.Win32.RegistryKey
