@@ -325,12 +325,14 @@ Partial Public Class FormMain
             ' tab.
             _NoWkSet = True
             '------------------------------------------------ タブ①
+            ' The saved name counts as the one already loaded, so _TB_File_Work does not reset
+            ' the restored settings as it does for a newly picked file.
+            _PrvFile1 = _File1
             _CbBx_Src1.SelectedIndex = _SrcIdx1
             Select Case _SrcIdx1
                 Case 3
-                    ' The blank colour restored here for source 3 can be replaced twice below.
-                    ' _TB_File_Work resets it when the file name differs from the last one
-                    ' recorded. The colour-type block then overwrites it when _ColIdx1 is 0 to 2.
+                    ' The blank colour restored here for source 3 is overwritten by the
+                    ' colour-type block below when _ColIdx1 is 0 to 2.
                     _ChkB_UseColMod1.Checked = _FileAtr1._UseBlnkCol
                     _B_ModCol1.BackColor = _FileAtr1._BlnkCol
                 Case Else
@@ -375,11 +377,12 @@ Partial Public Class FormMain
             _PB1.OzAspectRatio = 0
 
             '------------------------------------------------ タブ②
+            _PrvFile2 = _File2
             _CbBx_Src2.SelectedIndex = _SrcIdx2
             Select Case _SrcIdx2
                 Case 3
-                    ' As in the first tab: the file reset and the colour-type block below can
-                    ' replace this blank colour.
+                    ' As in the first tab: the colour-type block below can replace this blank
+                    ' colour.
                     _ChkB_UseColMod2.Checked = _FileAtr2._UseBlnkCol
                     _B_ModCol2.BackColor = _FileAtr2._BlnkCol
                 Case Else

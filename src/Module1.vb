@@ -434,12 +434,12 @@ Partial Module Module1
                 _sw.WriteLine("MergeLoc3=" & _MrgLoc3.X.ToString & "," & _MrgLoc3.Y.ToString)
                 _sw.WriteLine("")
                 '-----------------------------------------------------------------------------------
-                _sw.WriteLine("OutFile=" & _File4)
+                _sw.WriteLine("OutFile=" & _FormMain._TB_File4.Text)
                 _sw.WriteLine("OutputType=" & _RqOutFmt.ToString)
                 _sw.WriteLine("CombineType=" & _RqCmbiType.ToString)
                 _sw.WriteLine("OutWidth=" & _RqOutW.ToString)
                 _sw.WriteLine("OutHeight=" & _RqOutH.ToString)
-                _sw.WriteLine("Quality=" & _RqWrtQty.ToString)
+                _sw.WriteLine("Quality=" & _FormMain._UD_WrtQty.Value.ToString)
                 _sw.WriteLine("BackColor=" & _RqOutBackCol.ToArgb.ToString)
                 _sw.WriteLine("")
                 '-----------------------------------------------------------------------------------
@@ -489,6 +489,7 @@ Partial Module Module1
             '-----------------------------------------------------------------------------------
             _SrcIdx1 = _Int("SourceType1", 0)
             _File1 = _Str("SourceFile1")
+            _FileAtr1._FileName = _File1
             _ColIdx1 = _Int("ColorType1", 0)
             _FileAtr1._UseTransCol = _Bool("UseTransColor1")
             _FileAtr1._TrnsCol = _Col("TransColor1", Color.Black)
@@ -511,6 +512,7 @@ Partial Module Module1
             '-----------------------------------------------------------------------------------
             _SrcIdx2 = _Int("SourceType2", 0)
             _File2 = _Str("SourceFile2")
+            _FileAtr2._FileName = _File2
             _ColIdx2 = _Int("ColorType2", 0)
             _FileAtr2._UseTransCol = _Bool("UseTransColor2")
             _FileAtr2._TrnsCol = _Col("TransColor2", Color.Black)
