@@ -473,8 +473,9 @@ Partial Module Module1
                 Next
             End If
             ' A missing file or key gives the value the designer sets on the control, so every
-            ' up-down _SetCtrl sets stays in its range. Combo boxes take their first item, and the
-            ' window keeps the bounds Me_Load gave it.
+            ' up-down _SetCtrl sets stays in its range. Combo boxes take their first item, except
+            ' the font, which stays unselected so that the text takes its default font. The window
+            ' keeps the bounds Me_Load gave it.
             Dim _Str As Func(Of String, String) = Function(_Key) If(_Ini.ContainsKey(_Key), _Ini(_Key), "")
             Dim _Int As Func(Of String, Integer, Integer) = Function(_Key, _Def) If(_Ini.ContainsKey(_Key), CInt(_Ini(_Key)), _Def)
             Dim _Bool As Func(Of String, Boolean) = Function(_Key) _Ini.ContainsKey(_Key) AndAlso CBool(_Ini(_Key))
@@ -543,7 +544,7 @@ Partial Module Module1
             _RqEdgW = _Int("EdgeWidth", 3)
             _RqFntSiz = _Int("FontSize", 40)
             _RotDegT = _Int("TextRotationDeg", 0)
-            _RqFontIdx = _Int("Font", 0)
+            _RqFontIdx = _Int("Font", -1)
             _RqBold = _Bool("Bold")
             _RqShadow = _Bool("Shadow")
             _RqVirt = _Bool("Virtical")

@@ -79,7 +79,7 @@ Public Class IniTests
         _UI(Sub()
                 With _FormMain
                     ._UD_InDia1.Value = 500 : ._UD_Zoom2.Value = 300 : ._UD_FontSize.Value = 12 : ._UD_WrtQty.Value = 50
-                    ._CbBx_Rot2.SelectedIndex = 3 : ._ChkB_TxtIta.Checked = True : ._B_BoxCol.BackColor = Color.Red
+                    ._CbBx_Rot2.SelectedIndex = 3 : ._CbBx_Font.SelectedIndex = 1 : ._ChkB_TxtIta.Checked = True : ._B_BoxCol.BackColor = Color.Red
                     ._StsMsg.Text = ""
                 End With
             End Sub)
@@ -110,11 +110,12 @@ Public Class IniTests
                     For Each _P As KeyValuePair(Of Button, Color) In _Cols
                         Assert.True(_P.Value.ToArgb = _P.Key.BackColor.ToArgb, _P.Key.Name)
                     Next
-                    ' Combo boxes at their first item, check boxes clear.
+                    ' Combo boxes at their first item, no font chosen, check boxes clear.
                     For Each _C As ComboBox In {._CbBx_Src1, ._CbBx_ColType1, ._CbBx_ClipType1, ._CbBx_Rot1, ._CbBx_Src2, ._CbBx_ColType2, ._CbBx_ClipType2, ._CbBx_Rot2,
-                                                ._CbBx_Font, ._CbBx_Grad, ._CbBx_Align, ._CbBx_DrawType, ._CbBx_OutFmt, ._CbBx_CmbiType}
+                                                ._CbBx_Grad, ._CbBx_Align, ._CbBx_DrawType, ._CbBx_OutFmt, ._CbBx_CmbiType}
                         Assert.True(_C.SelectedIndex = 0, _C.Name)
                     Next
+                    Assert.Equal(-1, ._CbBx_Font.SelectedIndex)
                     For Each _C As CheckBox In {._ChkB_UseColMod1, ._ChkB_KeepAsp1, ._ChkB_UseColMod2, ._ChkB_KeepAsp2, ._ChkB_TxtBold, ._ChkB_TxtShadow,
                                                 ._ChkB_TxtVirt, ._ChkB_TxtIta, ._ChkB_TxtBox, ._ChkB_TxtBack}
                         Assert.False(_C.Checked, _C.Name)
