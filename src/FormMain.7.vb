@@ -471,8 +471,10 @@ Partial Public Class FormMain
             _CbBx_OutFmt.SelectedIndex = _RqOutFmt
             _CbBx_CmbiType.SelectedIndex = _RqCmbiType
 
-            _UD_OutW.Value = _RqOutW
-            _UD_OutH.Value = _RqOutH
+            ' The merges the handlers above run put the real output size into _RqOutW and _RqOutH,
+            ' which can lie outside the boxes' range, so the boxes take the nearest value they hold.
+            _UD_OutW.Value = Math.Min(Math.Max(_RqOutW, _UD_OutW.Minimum), _UD_OutW.Maximum)
+            _UD_OutH.Value = Math.Min(Math.Max(_RqOutH, _UD_OutH.Minimum), _UD_OutH.Maximum)
             _UD_WrtQty.Value = _RqWrtQty
 
             _UD_LocX1.Value = _MrgLoc1.X

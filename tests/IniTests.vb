@@ -75,6 +75,20 @@ Public Class IniTests
     End Sub
 
     <Fact>
+    Public Sub AnOutputWiderThanItsSizeBoxStillRestores()
+        _UI(Sub()
+                _FileAtr1._FileName = Path.Combine(_Dir, "big1.png") : _FileAtr1._ClipImg = New Bitmap(6000, 10)
+                _FileAtr2._FileName = Path.Combine(_Dir, "big2.png") : _FileAtr2._ClipImg = New Bitmap(6000, 10)
+                _FormMain._CbBx_CmbiType.SelectedIndex = -1
+                _FormMain._CbBx_CmbiType.SelectedIndex = 0      ' 2を右に結合: 12000 wide, the box holds 9999
+                _WrtIni()
+                _FormMain._StsMsg.Text = ""
+            End Sub)
+        _ReadIni()
+        Assert.Equal("初期化終了", _UI(Function() _FormMain._StsMsg.Text))
+    End Sub
+
+    <Fact>
     Public Sub WithoutTheFileTheControlsTakeTheDesignersValues()
         _UI(Sub()
                 With _FormMain
