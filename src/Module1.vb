@@ -435,12 +435,12 @@ Partial Module Module1
                 _sw.WriteLine("MergeLoc3=" & _MrgLoc3.X.ToString & "," & _MrgLoc3.Y.ToString)
                 _sw.WriteLine("")
                 '-----------------------------------------------------------------------------------
-                _sw.WriteLine("OutFile=" & _File4)
+                _sw.WriteLine("OutFile=" & _FormMain._TB_File4.Text)
                 _sw.WriteLine("OutputType=" & _RqOutFmt.ToString)
                 _sw.WriteLine("CombineType=" & _RqCmbiType.ToString)
                 _sw.WriteLine("OutWidth=" & _RqOutW.ToString)
                 _sw.WriteLine("OutHeight=" & _RqOutH.ToString)
-                _sw.WriteLine("Quality=" & _RqWrtQty.ToString)
+                _sw.WriteLine("Quality=" & _FormMain._UD_WrtQty.Value.ToString)
                 _sw.WriteLine("BackColor=" & _RqOutBackCol.ToArgb.ToString)
                 _sw.WriteLine("")
                 '-----------------------------------------------------------------------------------
@@ -473,8 +473,9 @@ Partial Module Module1
                 Next
             End If
             ' A missing file or key gives the value the designer sets on the control, so every
-            ' up-down _SetCtrl sets stays in its range. Combo boxes take their first item, and the
-            ' window keeps the bounds Me_Load gave it.
+            ' up-down _SetCtrl sets stays in its range. Combo boxes take their first item, except
+            ' the font, which stays unselected so that the text takes its default font. The window
+            ' keeps the bounds Me_Load gave it.
             Dim _Str As Func(Of String, String) = Function(_Key) If(_Ini.ContainsKey(_Key), _Ini(_Key), "")
             Dim _Int As Func(Of String, Integer, Integer) = Function(_Key, _Def) If(_Ini.ContainsKey(_Key), CInt(_Ini(_Key)), _Def)
             Dim _Bool As Func(Of String, Boolean) = Function(_Key) _Ini.ContainsKey(_Key) AndAlso CBool(_Ini(_Key))
@@ -490,6 +491,7 @@ Partial Module Module1
             '-----------------------------------------------------------------------------------
             _SrcIdx1 = _Int("SourceType1", 0)
             _File1 = _Str("SourceFile1")
+            _FileAtr1._FileName = _File1
             _ColIdx1 = _Int("ColorType1", 0)
             _FileAtr1._UseTransCol = _Bool("UseTransColor1")
             _FileAtr1._TrnsCol = _Col("TransColor1", Color.Black)
@@ -512,6 +514,7 @@ Partial Module Module1
             '-----------------------------------------------------------------------------------
             _SrcIdx2 = _Int("SourceType2", 0)
             _File2 = _Str("SourceFile2")
+            _FileAtr2._FileName = _File2
             _ColIdx2 = _Int("ColorType2", 0)
             _FileAtr2._UseTransCol = _Bool("UseTransColor2")
             _FileAtr2._TrnsCol = _Col("TransColor2", Color.Black)
@@ -541,7 +544,7 @@ Partial Module Module1
             _RqEdgW = _Int("EdgeWidth", 3)
             _RqFntSiz = _Int("FontSize", 40)
             _RotDegT = _Int("TextRotationDeg", 0)
-            _RqFontIdx = _Int("Font", 0)
+            _RqFontIdx = _Int("Font", -1)
             _RqBold = _Bool("Bold")
             _RqShadow = _Bool("Shadow")
             _RqVirt = _Bool("Virtical")
