@@ -112,7 +112,8 @@ Public Class MergeTests
         Threading.Thread.Sleep(1600)
         Assert.False(_UI(Function() _FormMain._ChkB_Move1.Checked))
         Assert.Equal(_Exp.X, _UI(Function() CInt(_FormMain._UD_LocX1.Value)))
-        Assert.Equal(New Size(40 + _Exp.X, 30 + _Exp.Y), _UI(Function() _OutBMP.Size))
+        Assert.Equal(New Size(40 + _Exp.X, Math.Max(30 + _Exp.Y, 50)), _UI(Function() _OutBMP.Size))
+        Assert.Equal(Color.Red.ToArgb, _Px(39 + _Exp.X, 29 + _Exp.Y))
     End Sub
 
     <Fact>
@@ -170,5 +171,7 @@ Public Class MergeTests
             Assert.Equal(New Size(60, 50), _Back.Size)
         End Using
         Assert.Equal(_Tmp, _UI(Function() _FileAtr1._FileName))
+        Assert.Equal(New Size(60, 50), _UI(Function() _FileAtr1._OrgSize))
+        Assert.Equal(New Size(60, 50), _UI(Function() _FileAtr1._ClipImg.Size))
     End Sub
 End Class
