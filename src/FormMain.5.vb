@@ -346,8 +346,14 @@ Partial Public Class FormMain
   ' リストビューのファイルを選択
   '
   Public Sub _SelFileLV(ByVal _Idx As Integer)
+    Dim _Prv As Boolean
     Try
+      ' Selecting by code only marks the file. With _NoWkLV set, _FileLV_Changed does not take it
+      ' as a pick, which on the output tab would put an input file into the output name.
+      _Prv = _NoWkLV
+      _NoWkLV = True
       _FileLV.Items(_Idx).Selected = True
+      _NoWkLV = _Prv
     Catch _e As Exception
       _LogOut(_e)
     End Try

@@ -148,6 +148,10 @@ Partial Public Class FormMain
             ' The file name goes into the working record, which is then stored back into the
             ' matching per-image field.
             _StcWk._FileName = _TB.Text
+            ' The new picture is merged as the boxes are reset below: zoom 100, opacity 100, at 0,0.
+            _StcWk._Zoom = 100
+            _StcWk._Opa = 100
+            _StcWk._MrgLoc = Point.Empty
             If _Tgt = 1 Then
                 _FileAtr1 = _StcWk
                 _PrvFile1 = _PrvFile

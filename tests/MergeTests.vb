@@ -163,15 +163,22 @@ Public Class MergeTests
                 _FormMain._B_Wrt.PerformClick()
             End Sub)
         Assert.Equal("クリップボードに出力しました", _UI(Function() _FormMain._StsMsg.Text))
-        ' 確定: the output goes to Temp and becomes image 1
-        _UI(Sub() _FormMain._B_Fix.PerformClick())
+        ' 確定: the output goes to Temp and becomes image 1, merged at zoom 100, opacity 100, 0,0
+        _UI(Sub()
+                _FileAtr1._Opa = 40
+                _MrgBMP()
+                _FormMain._B_Fix.PerformClick()
+            End Sub)
         Dim _Tmp As String = _UI(Function() _FormMain._TB_File1.Text)
         Assert.Equal(Path.Combine(_Dir, "Temp"), Path.GetDirectoryName(_Tmp))
         Using _Back As New Bitmap(_Tmp)
             Assert.Equal(New Size(60, 50), _Back.Size)
+            Assert.Equal(_Back.GetPixel(5, 5).ToArgb, _Px(5, 5))
         End Using
         Assert.Equal(_Tmp, _UI(Function() _FileAtr1._FileName))
         Assert.Equal(New Size(60, 50), _UI(Function() _FileAtr1._OrgSize))
         Assert.Equal(New Size(60, 50), _UI(Function() _FileAtr1._ClipImg.Size))
+        ' the folder list follows image 1 to Temp; the output name stays
+        Assert.Equal(Path.Combine(_OutDir, "q100.jpg"), _UI(Function() _FormMain._TB_File4.Text))
     End Sub
 End Class
