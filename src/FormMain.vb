@@ -11,6 +11,9 @@ Partial Public Class FormMain
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        ' The layout is designed for the system font of AutoScaleBaseSize (5, 12). Under Mono another
+        ' default font would rescale the form and push the right-anchored controls out of their pages.
+        AutoScale = False
     End Sub
 
     ''' <summary>
