@@ -260,7 +260,7 @@ Partial Public Class FormMain
                         _PB4.Visible = True
                     End If
 
-                    If T_File IsNot Nothing AndAlso T_File.Text <> "" Then
+                    If T_File IsNot Nothing AndAlso File.Exists(T_File.Text) Then
                         _SelFile = T_File.Text
                         _CurDir = Path.GetDirectoryName(_SelFile)
                         If _CurDir <> _PrvDir Then
