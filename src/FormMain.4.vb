@@ -306,11 +306,14 @@ Partial Public Class FormMain
     Private Sub _ChkB_UseColMod_Changed(sender As System.Object, e As System.EventArgs) Handles _ChkB_UseColMod1.CheckedChanged, _ChkB_UseColMod2.CheckedChanged
         Try
             Dim C As CheckBox = DirectCast(sender, CheckBox), F As _StrcFileAtr = Nothing
-            ' Only the flag for the currently selected colour type follows the checkbox.
+            ' Only the flag for the currently selected colour type follows the checkbox; with the
+            ' blank source (3) it is the blank colour's flag, which the checkbox then shows.
             If C.Name.EndsWith("1") Then
                 _Tgt = 1
                 F = _FileAtr1
-                Select Case _CbBx_ColType1.SelectedIndex
+                Select Case If(_CbBx_Src1.SelectedIndex = 3, 3, _CbBx_ColType1.SelectedIndex)
+                    Case 3
+                        _FileAtr1._UseBlnkCol = C.Checked
                     Case 0
                         _FileAtr1._UseTransCol = C.Checked
                     Case 1
@@ -321,7 +324,9 @@ Partial Public Class FormMain
             Else
                 _Tgt = 2
                 F = _FileAtr2
-                Select Case _CbBx_ColType2.SelectedIndex
+                Select Case If(_CbBx_Src2.SelectedIndex = 3, 3, _CbBx_ColType2.SelectedIndex)
+                    Case 3
+                        _FileAtr2._UseBlnkCol = C.Checked
                     Case 0
                         _FileAtr2._UseTransCol = C.Checked
                     Case 1

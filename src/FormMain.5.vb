@@ -426,7 +426,7 @@ Partial Public Class FormMain
   ' ピクチャドラッグ中
   '
   Private Sub _PB_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) _
-      Handles _PB1.DragEnter
+      Handles _PB1.DragEnter, _PB2.DragEnter
     Try
       If e.Data.GetDataPresent(DataFormats.FileDrop) Then
         e.Effect = DragDropEffects.Copy

@@ -475,7 +475,7 @@ Partial Public Class FormMain
             End Try
         End Sub
 
-        Private Sub _MakFnt()
+        Friend Sub _MakFnt()
             Try
                 ' Leaves _RqFont unchanged when there is no font list or the combo index lies
                 ' outside it.

@@ -1408,10 +1408,7 @@ Partial Module Module1
                     _MakeTxt()
                 Case "_UD_FontSize"
                     _RqFntSiz = _Val
-                    ' 書体と太字・斜体はそのままで大きさだけ作り直す
-                    If _RqFont Is Nothing = False Then
-                        _RqFont = New Font(_RqFont.FontFamily, _RqFntSiz, _RqFont.Style)
-                    End If
+                    _FormMain._MakFnt()
                     _MakeTxt()
                 Case "_UD_RotDeg3"
                     _RotDegT = _Val
