@@ -491,6 +491,8 @@ Partial Public Class FormMain
         _Fn = _FileAtr1._FileName
         _FileAtr1._TrnsCol = _Col2
         _FileAtr1._UseTransCol = True
+        ' The use box shows the flag, as a change of colour type shows it.
+        _ChkB_UseColMod1.Checked = True
         _B_ModCol1.BackColor = _Col2
         _B_ModCol1.ForeColor = _Col1
       ElseIf _Tgt = 2 Then
@@ -500,6 +502,7 @@ Partial Public Class FormMain
         _Fn = _FileAtr2._FileName
         _FileAtr2._TrnsCol = _Col2
         _FileAtr2._UseTransCol = True
+        _ChkB_UseColMod2.Checked = True
         _B_ModCol2.BackColor = _Col2
         _B_ModCol2.ForeColor = _Col1
       End If

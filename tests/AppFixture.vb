@@ -45,6 +45,18 @@ Public Module AppFixture
         Return Module1._IniDone
     End Function
 
+    ''' <summary>
+    ''' The first tab, and both images' sources back to ファイル, as a user sets them: what a test
+    ''' of the images takes for granted, whatever the test before it left.
+    ''' </summary>
+    Public Sub _Reset()
+        _UI(Sub()
+                _FormMain._TC.SelectedIndex = 0
+                _FormMain._CbBx_Src1.SelectedIndex = 0
+                _FormMain._CbBx_Src2.SelectedIndex = 0
+            End Sub)
+    End Sub
+
     ''' <summary>Runs _Act on the form's thread once the program is up.</summary>
     Public Sub _UI(ByVal _Act As Action)
         Assert.True(_Started, "the program did not finish its start-up")

@@ -55,6 +55,7 @@ Public Class DesktopTests
     <Fact>
     Public Sub PickTakesTheColourUnderThePointer()
         ' The picture's first and last pixels lie next to its border: a pixel off gives another colour.
+        _Reset()
         For Each _Corner As Boolean In {False, True}
             Dim _Pick As Color = _UI(Function()
                                          _FormMain._TC.SelectedIndex = 0

@@ -15,11 +15,8 @@ Public Class ImageTests
 
     Private Sub _Load(ByVal _Name As String)
         Dim _Fn As String = _Pic(_Name)
-        _UI(Sub()
-                _FormMain._TC.SelectedIndex = 0
-                _FormMain._CbBx_Src1.SelectedIndex = 0
-                _FormMain._TB_File1.Text = _Fn
-            End Sub)
+        _Reset()
+        _UI(Sub() _FormMain._TB_File1.Text = _Fn)
     End Sub
 
     Private Function _Px(ByVal x As Integer, ByVal y As Integer) As Color

@@ -13,6 +13,7 @@ Public Class IniTests
         Dim _F1 As String = _Pic("ini1.png"), _F2 As String = _Pic("ini2.png"), _F3 As String = _Pic("ini3.png")
         Dim _Out As String = Path.Combine(_Dir, "ini-out.png")
         Dim _Bnd As New Rectangle(60, 70, 1000, 700)
+        _Reset()
         _UI(Sub()
                 With _FormMain
                     ._TB_File1.Text = _F1
@@ -79,6 +80,10 @@ Public Class IniTests
         _UI(Sub()
                 _FileAtr1._FileName = Path.Combine(_Dir, "big1.png") : _FileAtr1._ClipImg = New Bitmap(6000, 10)
                 _FileAtr2._FileName = Path.Combine(_Dir, "big2.png") : _FileAtr2._ClipImg = New Bitmap(6000, 10)
+                ' Both layers at the zoom and opacity a user can set, whatever the test before left.
+                For Each _UD As OzUD.OzUD In {_FormMain._UD_Zoom1, _FormMain._UD_Opa1, _FormMain._UD_Zoom2, _FormMain._UD_Opa2}
+                    _FormMain._CtrlValue(_UD, "100")
+                Next
                 _FormMain._CbBx_CmbiType.SelectedIndex = -1
                 _FormMain._CbBx_CmbiType.SelectedIndex = 0      ' 2を右に結合: 12000 wide, the box holds 9999
                 _WrtIni()

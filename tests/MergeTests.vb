@@ -123,10 +123,11 @@ Public Class MergeTests
         Directory.CreateDirectory(_OutDir)
         Dim _Fmts() As String = {".jpg", ".bmp", ".gif", ".png"}
         For i As Integer = 0 To 3
+            Dim _Fmt As Integer = i
             Dim _Fn As String = Path.Combine(_OutDir, "out" & _Fmts(i))
             File.Delete(_Fn)
             _UI(Sub()
-                    _FormMain._CbBx_OutFmt.SelectedIndex = i
+                    _FormMain._CbBx_OutFmt.SelectedIndex = _Fmt
                     _FormMain._TB_File4.Text = _Fn
                     _FormMain._B_Wrt.PerformClick()
                 End Sub)
