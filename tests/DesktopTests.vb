@@ -36,6 +36,8 @@ Public Class DesktopTests
 
     <Fact>
     Public Sub ScreenSourceCapturesTheScreenTwice()
+        ' From ファイル, so that the first capture changes the source and only the file box shows it.
+        _Reset()
         For _Round As Integer = 1 To 2
             Using _Before As Bitmap = _Capture()
                 Assert.True(File.Exists(_Shot), "capture " & _Round & " wrote no Screen1.bmp")
