@@ -491,7 +491,8 @@ Partial Public Class FormMain
         _Fn = _FileAtr1._FileName
         _FileAtr1._TrnsCol = _Col2
         _FileAtr1._UseTransCol = True
-        ' The use box shows the flag, as a change of colour type shows it.
+        ' The use box shows the flag, as after a change of colour type, so that clearing the box
+        ' or a new picture clears the flag.
         _ChkB_UseColMod1.Checked = True
         _B_ModCol1.BackColor = _Col2
         _B_ModCol1.ForeColor = _Col1

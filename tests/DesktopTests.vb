@@ -36,7 +36,7 @@ Public Class DesktopTests
 
     <Fact>
     Public Sub ScreenSourceCapturesTheScreenTwice()
-        ' From ファイル, so that the first capture changes the source and only the file box shows it.
+        ' From ファイル: leaving ブランク would enable the colour and turn boxes between the two shots.
         _Reset()
         For _Round As Integer = 1 To 2
             Using _Before As Bitmap = _Capture()
@@ -56,8 +56,9 @@ Public Class DesktopTests
 
     <Fact>
     Public Sub PickTakesTheColourUnderThePointer()
-        ' The picture's first and last pixels lie next to its border: a pixel off gives another colour.
+        ' From ファイル: with ブランク the button opens the colour dialog instead.
         _Reset()
+        ' The picture's first and last pixels lie next to its border: a pixel off gives another colour.
         For Each _Corner As Boolean In {False, True}
             Dim _Pick As Color = _UI(Function()
                                          _FormMain._TC.SelectedIndex = 0

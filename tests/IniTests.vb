@@ -13,6 +13,7 @@ Public Class IniTests
         Dim _F1 As String = _Pic("ini1.png"), _F2 As String = _Pic("ini2.png"), _F3 As String = _Pic("ini3.png")
         Dim _Out As String = Path.Combine(_Dir, "ini-out.png")
         Dim _Bnd As New Rectangle(60, 70, 1000, 700)
+        ' ファイル sources, so that the use boxes set the colour flags and not the blank's.
         _Reset()
         _UI(Sub()
                 With _FormMain
