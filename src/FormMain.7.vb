@@ -148,7 +148,13 @@ Partial Public Class FormMain
             ' The file name goes into the working record, which is then stored back into the
             ' matching per-image field.
             _StcWk._FileName = _TB.Text
-            ' The new picture is merged as the boxes are reset below: zoom 100, opacity 100, at 0,0.
+            ' The new picture takes the values the boxes are reset to below: no clip rectangle,
+            ' no free or clip angle, inner ratio 50 (the stars are rebuilt), zoom 100, opacity 100,
+            ' at 0,0.
+            _StcWk._ClipRect = Rectangle.Empty
+            _StcWk._RotDeg = 0
+            _StcWk._RotClipDeg = 0
+            _StcWk._InDia = 50
             _StcWk._Zoom = 100
             _StcWk._Opa = 100
             _StcWk._MrgLoc = Point.Empty
@@ -184,6 +190,7 @@ Partial Public Class FormMain
             _UD_Zoom.Value = 100
             _UD_Opa.Value = 100
             _NoWkFile = False
+            _MakePoly(_Tgt)
             _MakTB4()
             _InCodeSet = False
             _SetImg(_Tgt, _TB.Text)

@@ -13,7 +13,7 @@ Partial Public Class FormMain
         InitializeComponent()
         ' The layout is designed for the system font of AutoScaleBaseSize (5, 12). Under Mono another
         ' default font would rescale the form and push the right-anchored controls out of their pages.
-        AutoScale = False
+        AutoScaleMode = AutoScaleMode.None
     End Sub
 
     ''' <summary>
