@@ -133,7 +133,7 @@ Partial Public Class BitmapEx
                                 CP.AddString(Lines(I)(J).ToString, Fnt.FontFamily, CInt(Fnt.Style), Em, New PointF(0, J * LH), StringFormat.GenericDefault)
                                 Dim CB As RectangleF = CP.GetBounds
                                 CP.Transform(New Matrix(1, 0, 0, 1, (LH - CB.Width) / 2 - CB.X, 0))
-                                LPs(I).AddPath(CP, False)
+                                If CP.PointCount > 0 Then LPs(I).AddPath(CP, False)
                             End Using
                         Next
                         Lens(I) = Lines(I).Length * LH
@@ -153,7 +153,7 @@ Partial Public Class BitmapEx
                     Else
                         LPs(I).Transform(New Matrix(1, 0, 0, 1, Sft, 0))
                     End If
-                    GP.AddPath(LPs(I), False)
+                    If LPs(I).PointCount > 0 Then GP.AddPath(LPs(I), False)
                     LPs(I).Dispose()
                 Next
 

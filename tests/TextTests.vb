@@ -72,6 +72,10 @@ Public Class TextTests
                     _Apply("")
                     Assert.Null(_RotTxtBMP)
                     Assert.Null(._PB3.OzSrcBitmap)
+                    ' A first line that draws nothing leaves the second one drawn.
+                    _Apply(vbCrLf & "AB")
+                    Assert.True(_Count(_OutBMP, _Red) > 100)
+                    _Apply("")
                     _FileAtr1._FileName = "" : _FileAtr1._ClipImg = Nothing
                 End With
             End Sub)
@@ -129,6 +133,9 @@ Public Class TextTests
                 _FormMain._ChkB_TxtVirt.Checked = True
                 Assert.True(_TxtBMP.Height > _TxtBMP.Width, "縦書き")
                 Assert.True(_At(0.25, 1 / 6).A = 0 AndAlso _At(0.25, 5 / 6).A > 0 AndAlso _At(0.75, 1 / 6).A > 0, "下揃え")
+                ' A vertical line that begins with a space draws the characters after it.
+                _Apply(" ■")
+                Assert.True(_Count(_TxtBMP, Function(x, y, c) c.A > 0) > 100)
                 _FormMain._ChkB_TxtVirt.Checked = False
                 ' A new size rebuilds the chosen font.
                 Dim _H As Integer = _TxtBMP.Height
