@@ -602,9 +602,11 @@ Partial Public Class FormMain
             If C.Name.EndsWith("1") Then
                 _Tgt = 1 : _FileAtr1._TrimType = C.SelectedIndex
                 F = _FileAtr1 : _UD_InDia1.Enabled = Star
+                If _ChkB_KeepAsp1.Checked Then _ChkB_KeepAsp_Changed(_ChkB_KeepAsp1, e)
             Else
                 _Tgt = 2 : _FileAtr2._TrimType = C.SelectedIndex
                 F = _FileAtr2 : _UD_InDia2.Enabled = Star
+                If _ChkB_KeepAsp2.Checked Then _ChkB_KeepAsp_Changed(_ChkB_KeepAsp2, e)
             End If
             ' The image is rebuilt with the newly selected clip shape.
             _SetImg(_Tgt, F._FileName)

@@ -723,7 +723,8 @@ Partial Module Module1
         Try
             ' Types 1 to 5 turn or flip the colour picture in place. Type 6 draws it turned by
             ' _RotDeg (clockwise) in the middle of a canvas that holds the turned corners, then
-            ' _DrwRot trims the empty canvas around it.
+            ' _DrwRot trims the empty canvas around it. The flips 4 and 5 mirror across the diagonal
+            ' (Rotate90FlipX) and then turn, as libgdiplus leaves a flip with no turn undone.
             Select Case _FA._RotType
                 Case 1
                     _RotBMP.RotateFlip(RotateFlipType.Rotate90FlipNone)
@@ -732,9 +733,11 @@ Partial Module Module1
                 Case 3
                     _RotBMP.RotateFlip(RotateFlipType.Rotate180FlipNone)
                 Case 4
-                    _RotBMP.RotateFlip(RotateFlipType.RotateNoneFlipX)
+                    _RotBMP.RotateFlip(RotateFlipType.Rotate90FlipX)
+                    _RotBMP.RotateFlip(RotateFlipType.Rotate90FlipNone)
                 Case 5
-                    _RotBMP.RotateFlip(RotateFlipType.RotateNoneFlipY)
+                    _RotBMP.RotateFlip(RotateFlipType.Rotate90FlipX)
+                    _RotBMP.RotateFlip(RotateFlipType.Rotate270FlipNone)
                 Case 6
                     Dim _Rad As Double = _FA._RotDeg * Math.PI / 180
                     Dim _Cos As Double = Math.Abs(Math.Cos(_Rad))

@@ -109,6 +109,19 @@ Public Class ImageTests
     End Sub
 
     <Fact>
+    Public Sub FlipsMirrorThePictureAndItsLayer()
+        _Load("flip")
+        ' 左右反転 puts the blue corner top-right, 上下反転 bottom-left.
+        Dim _Exp() As Point = {New Point(115, 5), New Point(5, 75)}
+        For i As Integer = 0 To 1
+            Dim _Typ As Integer = 4 + i, _P As Point = _Exp(i)
+            _UI(Sub() _FormMain._CbBx_Rot1.SelectedIndex = _Typ)
+            Assert.Equal(Color.Blue.ToArgb, _Px(_P.X, _P.Y).ToArgb)
+            Assert.Equal(Color.Blue.ToArgb, _UI(Function() _FileAtr1._ClipImg.GetPixel(_P.X, _P.Y).ToArgb))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ClipShapeFollowsItsRectangle()
         _Load("clip")
         ' A drag on the picture fills X, Y, W and H.
@@ -149,6 +162,18 @@ Public Class ImageTests
                                                          Return _FormMain._UD_InDia1.Enabled
                                                      End Function))
         Next
+        ' 縦横比を保つ gives a drag the ratio of the clip shape chosen after it was ticked.
+        _UI(Sub()
+                _FormMain._CbBx_ClipType1.SelectedIndex = 1
+                _FormMain._ChkB_KeepAsp1.Checked = True
+                _FormMain._CbBx_ClipType1.SelectedIndex = 6
+            End Sub)
+        Assert.Equal(_UI(Function() CSng(_ListPolySize1(3).Height / _ListPolySize1(3).Width)), _UI(Function() _FormMain._PB1.OzAspectRatio))
+        Assert.Equal(0.0F, _UI(Function()
+                                   _FormMain._CbBx_ClipType1.SelectedIndex = 2
+                                   Return _FormMain._PB1.OzAspectRatio
+                               End Function))
+        _UI(Sub() _FormMain._ChkB_KeepAsp1.Checked = False)
     End Sub
 
     <Fact>
