@@ -520,13 +520,14 @@ Partial Public Class FormMain
 
   ' 出力画像クリック
   '
-  Private Sub _PB4_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) _
-      Handles _PB4.MouseDown
+  Private Sub _PB4_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) _
+      Handles _PB4.MouseUp
     Try
-      ' The pressed point is kept and the timer armed. A drag's OzSelectedRectangleChanged stops
-      ' the timer again, so only a click reaches _Tim_Pnt_Tick.
+      ' The released point is kept and the timer armed while a move box is still ticked. A drag's
+      ' box is taken before this by OzSelectedRectangleChanged, which clears the move boxes, so
+      ' only a click reaches _Tim_Pnt_Tick, however long the drag.
       _LocPnt = e.Location
-      _Tim_Pnt.Start()
+      If _Move1 OrElse _Move2 OrElse _Move3 Then _Tim_Pnt.Start()
     Catch _e As Exception
       _LogOut(_e)
     End Try
@@ -544,10 +545,11 @@ Partial Public Class FormMain
          Not _Move2 AndAlso _
          Not _Move3 Then Return
       ' This converts a pointer position to image coordinates by removing the margin and undoing
-      ' the zoom. X 250, left space 50 and scale 0.5 give 400. The quotient is rounded to an
-      ' integer on assignment.
-      _X = (_LocPnt.X - _PB4.OzSpaceLeft) / _PB4.OzCurrentScale
-      _Y = (_LocPnt.Y - _PB4.OzSpaceTop) / _PB4.OzCurrentScale
+      ' the zoom, less the point where the layer's 0, 0 lies on the output. X 250, left space 50,
+      ' scale 0.5 and a layer at 0, 0 give 400. The quotient is rounded to an integer on assignment.
+      Dim _I As Integer = If(_Move1, 0, If(_Move2, 1, 2))
+      _X = (_LocPnt.X - _PB4.OzSpaceLeft) / _PB4.OzCurrentScale - _MrgOrg(_I).X
+      _Y = (_LocPnt.Y - _PB4.OzSpaceTop) / _PB4.OzCurrentScale - _MrgOrg(_I).Y
       ' Only one target is updated per tick, and _Move1 takes priority over _Move2 and _Move3.
       If _Move1 Then
         If InvokeRequired Then

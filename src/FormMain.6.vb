@@ -153,8 +153,9 @@ Partial Public Class FormMain
                         Zm = 1
                     End If
                 End If
-                Dim x As Integer = e.SelectedRectangle.X
-                Dim y As Integer = e.SelectedRectangle.Y
+                ' X and Y are the box's place less the point where the layer's 0, 0 lies on the output.
+                Dim x As Integer = e.SelectedRectangle.X - _MrgOrg(Pr - 1).X
+                Dim y As Integer = e.SelectedRectangle.Y - _MrgOrg(Pr - 1).Y
                 If Pr = 1 Then
                     _FileAtr1._Zoom = Zm
                     If Me.InvokeRequired Then

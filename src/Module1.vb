@@ -285,6 +285,7 @@ Partial Module Module1
     Public _MrgLoc1 As Point
     Public _MrgLoc2 As Point
     Public _MrgLoc3 As Point
+    Public _MrgOrg(2) As Point
     '------------------------------------------
     Public _RqOutBackCol As Color
     Public _RqBoxCol As Color
@@ -1594,6 +1595,8 @@ Partial Module Module1
                         Using _OpaIA As New ImageAttributes
                             _OpaIA.SetColorMatrix(_OpaCM)
                             _Rct(i).Offset(-_Cnv.X, -_Cnv.Y)
+                            ' Where the layer's X, Y = 0, 0 lies on the output, for the moves drawn on it.
+                            _MrgOrg(i) = New Point(_Rct(i).X - _Loc(i).X, _Rct(i).Y - _Loc(i).Y)
                             _g.DrawImage(_Img(i), _Rct(i), 0, 0, _Img(i).Width, _Img(i).Height, GraphicsUnit.Pixel, _OpaIA)
                         End Using
                     End If

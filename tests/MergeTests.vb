@@ -79,40 +79,61 @@ Public Class MergeTests
         Assert.Equal(Color.Red.ToArgb, _Px(30, 5))
     End Sub
 
+    ''' <summary>Presses, moves or releases the left button on the output picture at picture point _At, as the control gets it.</summary>
+    Private Shared Sub _Mouse(ByVal _Ev As String, ByVal _At As Point)
+        _UI(Sub()
+                Dim _PB As OzPB = _FormMain._PB4
+                Dim _Scr As New Point(_PB.OzSpaceLeft + CInt(_At.X * _PB.OzCurrentScale), _PB.OzSpaceTop + CInt(_At.Y * _PB.OzCurrentScale))
+                GetType(Control).GetMethod("OnMouse" & _Ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                    Invoke(_PB, {New MouseEventArgs(MouseButtons.Left, 1, _Scr.X, _Scr.Y, 0)})
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub ABoxDrawnOnTheOutputPictureMovesAndZoomsTheLayer()
         _Set(0)
         _UI(Sub()
                 _FormMain._TC.SelectedIndex = 3
                 _FormMain._ChkB_Move2.Checked = True
-                _FormMain._PB4.OzSelectedRectangle = New Rectangle(10, 5, 10, 25)
             End Sub)
-        ' zoom 10/20 = 50 %, image 2 moved by 10, 5 from its place right of image 1
+        ' a slow drag (over the 1 s of _Tim_Pnt) from 10,5 to 20,30 over image 1
+        _Mouse("Down", New Point(10, 5))
+        Threading.Thread.Sleep(1300)
+        _Mouse("Move", New Point(20, 30))
+        _Mouse("Up", New Point(20, 30))
+        ' zoom 10/20 = 50 %: image 2 stands in the box, X 10 - 40 from its place right of image 1
         Assert.Equal(50, _UI(Function() CInt(_FormMain._UD_Zoom2.Value)))
+        Assert.Equal(-30, _UI(Function() CInt(_FormMain._UD_LocX2.Value)))
         Assert.False(_UI(Function() _FormMain._ChkB_Move2.Checked))
-        Assert.Equal(New Size(60, 30), _UI(Function() _OutBMP.Size))
-        Assert.Equal(Color.Blue.ToArgb, _Px(55, 10))
-        Assert.Equal(Color.White.ToArgb, _Px(45, 10))
+        Assert.Equal(New Size(40, 30), _UI(Function() _OutBMP.Size))
+        Assert.Equal(Color.Blue.ToArgb, _Px(10, 5))
+        Assert.Equal(Color.Blue.ToArgb, _Px(19, 29))
+        Assert.Equal(Color.Red.ToArgb, _Px(20, 29))
+        Assert.Equal(Color.Red.ToArgb, _Px(9, 5))
     End Sub
 
     <Fact>
     Public Sub AClickOnTheOutputPicturePlacesTheLayerThere()
-        _Set(2)
-        Dim _Exp As Point = _UI(Function()
-                                    _FormMain._TC.SelectedIndex = 3
-                                    _FormMain._ChkB_Move1.Checked = True
-                                    Dim _PB As OzPB = _FormMain._PB4
-                                    Dim _At As New Point(_PB.OzSpaceLeft + 30, _PB.OzSpaceTop + 20)
-                                    GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                                        Invoke(_PB, {New MouseEventArgs(MouseButtons.Left, 1, _At.X, _At.Y, 0)})
-                                    Return New Point(CInt(Math.Round(30 / _PB.OzCurrentScale)), CInt(Math.Round(20 / _PB.OzCurrentScale)))
-                                End Function)
+        _Set(0)
+        ' image 2 at 50 %, moved by 3, 4 from its place right of image 1
+        _UI(Sub()
+                _FileAtr2._Zoom = 50 : _FileAtr2._MrgLoc = New Point(3, 4)
+                _MrgBMP()
+                _FormMain._TC.SelectedIndex = 3
+                _FormMain._ChkB_Move2.Checked = True
+            End Sub)
+        _Mouse("Down", New Point(5, 3))
+        _Mouse("Up", New Point(5, 3))
         ' _Tim_Pnt ticks after 1 s
         Threading.Thread.Sleep(1600)
-        Assert.False(_UI(Function() _FormMain._ChkB_Move1.Checked))
-        Assert.Equal(_Exp.X, _UI(Function() CInt(_FormMain._UD_LocX1.Value)))
-        Assert.Equal(New Size(40 + _Exp.X, Math.Max(30 + _Exp.Y, 50)), _UI(Function() _OutBMP.Size))
-        Assert.Equal(Color.Red.ToArgb, _Px(39 + _Exp.X, 29 + _Exp.Y))
+        Assert.False(_UI(Function() _FormMain._ChkB_Move2.Checked))
+        Assert.Equal(-35, _UI(Function() CInt(_FormMain._UD_LocX2.Value)))
+        Assert.Equal(3, _UI(Function() CInt(_FormMain._UD_LocY2.Value)))
+        Assert.Equal(New Size(40, 30), _UI(Function() _OutBMP.Size))
+        Assert.Equal(Color.Blue.ToArgb, _Px(5, 3))
+        Assert.Equal(Color.Blue.ToArgb, _Px(14, 27))
+        Assert.Equal(Color.Red.ToArgb, _Px(4, 3))
+        Assert.Equal(Color.Red.ToArgb, _Px(15, 27))
     End Sub
 
     <Fact>
