@@ -28,7 +28,7 @@ Namespace OzDirTV
             End Set
         End Property
 
-        ''' <summary>Full path of the selected folder. Setting it opens the tree down to that folder and selects it; Nothing does nothing.</summary>
+        ''' <summary>Full path of the selected folder. Setting it opens the tree down to that folder and selects it, raising OzDirectoryChanged also when it is already selected; Nothing does nothing.</summary>
         Public Property OzSelectedDirectory As String
             Get
                 If SelectedNode Is Nothing Then Return Nothing
@@ -48,6 +48,7 @@ Namespace OzDirTV
                     node.Expand()
                     node = nxt
                 Next
+                If SelectedNode Is node Then RaiseEvent OzDirectoryChanged(Me, New OzDirectoryChangedEventArgs)
                 SelectedNode = node
                 node.EnsureVisible()
             End Set

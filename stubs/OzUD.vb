@@ -66,6 +66,13 @@ Namespace OzUD
             End Set
         End Property
 
+        ' Under Mono a value typed over the selected text is at times not yet in Value when focus
+        ' leaves: take it in before the form's Leave handlers read Value.
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            ValidateEditText()
+            MyBase.OnLeave(e)
+        End Sub
+
         Private Sub _FwdOpening(sender As Object, e As System.ComponentModel.CancelEventArgs)
             e.Cancel = True
             Dim pt As Point = Cursor.Position

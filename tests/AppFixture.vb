@@ -18,6 +18,8 @@ Public Module AppFixture
         Next
         File.Delete(Path.Combine(_Dir, "WelmeLio.txt"))
         Directory.CreateDirectory(Path.Combine(_Dir, "Mask"))
+        ' ImageTests' pictures folder, made before the folder tree first lists this folder's sub-folders.
+        Directory.CreateDirectory(Path.Combine(_Dir, "ImgTest"))
         ' A 20x20 mask: black top-left and bottom-right, white bottom-left, transparent black top-right.
         Using _Mask As New Bitmap(20, 20), _g As Graphics = Graphics.FromImage(_Mask)
             _g.CompositingMode = Drawing2D.CompositingMode.SourceCopy

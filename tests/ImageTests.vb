@@ -25,6 +25,11 @@ Public Class ImageTests
 
     <Fact>
     Public Sub FileTypedIntoEitherBoxShowsWithItsSize()
+        ' The pictures come from the folder the tree already shows, as the Pictures folder at start.
+        Dim _Fld As String = Path.Combine(_Dir, "ImgTest")
+        If Directory.Exists(_Fld) Then Directory.Delete(_Fld, True)
+        Directory.CreateDirectory(_Fld)
+        _UI(Sub() _FormMain._DirTV.OzSelectedDirectory = _Fld)
         _Load("typed")
         Assert.Equal(New Size(120, 80), _UI(Function() _FormMain._PB1.OzSrcBitmap.Size))
         Assert.Equal("W：120×H：80", _UI(Function() _FormMain._TB_OrgSize1.Text))
@@ -37,6 +42,13 @@ Public Class ImageTests
             End Sub)
         Assert.Equal(New Size(120, 80), _UI(Function() _FormMain._PB2.OzSrcBitmap.Size))
         Assert.Equal("W：120×H：80", _UI(Function() _FormMain._TB_OrgSize2.Text))
+        ' Tab changes show each tab's own picture, and the thumbnail list holds that folder's files.
+        _UI(Sub() _FormMain._TC.SelectedIndex = 0)
+        Assert.True(_UI(Function() _FormMain._PB1.Visible AndAlso Not _FormMain._PB2.Visible))
+        _UI(Sub() _FormMain._TC.SelectedIndex = 1)
+        Assert.True(_UI(Function() _FormMain._PB2.Visible AndAlso Not _FormMain._PB1.Visible))
+        Assert.Equal(2, _UI(Function() _FormMain._FileLV.Items.Count))
+        Assert.Equal("typed.png typed2.png", _UI(Function() _FormMain._FileLV.Items(0).Text & " " & _FormMain._FileLV.Items(1).Text))
     End Sub
 
     <Fact>
