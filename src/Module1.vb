@@ -649,8 +649,9 @@ Partial Module Module1
         Try
             ' Only a picture is taken. Without one the work file stays as it was.
             If Clipboard.ContainsImage = True Then
-                Using _ClipImg As Image = Clipboard.GetImage, _fs As New FileStream(_StrUp & "\Work\ClipBoard" & _Tgt.ToString & ".bmp", FileMode.Create)
-                    _ClipImg.Save(_fs, Imaging.ImageFormat.Bmp)
+                Using _ClipImg As Image = Clipboard.GetImage, _ms As New MemoryStream
+                    _ClipImg.Save(_ms, Imaging.ImageFormat.Bmp)
+                    File.WriteAllBytes(_StrUp & "\Work\ClipBoard" & _Tgt.ToString & ".bmp", _ms.ToArray)
                 End Using
             End If
         Catch ex As Exception

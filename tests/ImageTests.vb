@@ -42,15 +42,13 @@ Public Class ImageTests
     <Fact>
     Public Sub ClipboardAndBlankSources()
         _Load("sources")
-        ' Mono's clipboard hands back no pictures, so the work file is put where _GetClipBd
-        ' writes it; with text on the clipboard _GetClipBd must leave that file alone.
+        ' A 30x20 picture another program puts on the clipboard as image/png.
+        Dim _Fn As String = Path.Combine(_Dir, "ImgTest", "clip.png")
         Using _B As New Bitmap(30, 20)
-            _B.Save(Path.Combine(_Dir, "Work", "ClipBoard1.bmp"), Imaging.ImageFormat.Bmp)
+            _B.Save(_Fn, Imaging.ImageFormat.Png)
         End Using
-        _UI(Sub()
-                Clipboard.SetText("no picture")
-                _FormMain._CbBx_Src1.SelectedIndex = 1
-            End Sub)
+        Process.Start("xclip", "-selection clipboard -t image/png -i " & _Fn).WaitForExit()
+        _UI(Sub() _FormMain._CbBx_Src1.SelectedIndex = 1)
         Assert.Equal(New Size(30, 20), _UI(Function() _FormMain._PB1.OzSrcBitmap.Size))
         Assert.Equal("W：30×H：20", _UI(Function() _FormMain._TB_OrgSize1.Text))
         _UI(Sub()

@@ -155,12 +155,21 @@ Public Class MergeTests
             _Len(i) = New FileInfo(_Fn).Length
         Next
         Assert.True(_Len(0) < _Len(1), "quality 10 gives a smaller file than 100")
-        ' clipboard (Mono offers the image to X but cannot read an image back, so only the message)
+        ' clipboard: the output comes back as image 2 through its source クリップボード
         _UI(Sub()
                 _FormMain._CbBx_OutFmt.SelectedIndex = 4
                 _FormMain._B_Wrt.PerformClick()
             End Sub)
         Assert.Equal("クリップボードに出力しました", _UI(Function() _FormMain._StsMsg.Text))
+        _Reset()
+        _UI(Sub()
+                _FormMain._TC.SelectedIndex = 1
+                _FormMain._CbBx_Src2.SelectedIndex = 1
+            End Sub)
+        Assert.Equal("W：60×H：50", _UI(Function() _FormMain._TB_OrgSize2.Text))
+        ' back to red and blue, on the output tab, for 確定
+        _Set(0)
+        _UI(Sub() _FormMain._TC.SelectedIndex = 3)
         ' 確定: the output goes to Temp and becomes image 1, merged at zoom 100, opacity 100, 0,0
         _UI(Sub()
                 _FileAtr1._Opa = 40
