@@ -13,6 +13,8 @@ Partial Public Class BitmapEx
     ''' </summary>
     Public Function _BeginAccess(ByVal _BMP As Bitmap) As BitmapData
         Try
+            ' A lock that fails returns Nothing, not the data of an earlier, already unlocked bitmap.
+            _BMPData = Nothing
             _PxFmt = _BMP.PixelFormat
             ' Bytes per pixel from the format's bit count, e.g. 32 bits gives 4 and 24 bits gives
             ' 3. _GetPixelEx and _SetPixelEx use this value, so _BeginAccess must run first.

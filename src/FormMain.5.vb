@@ -95,6 +95,7 @@ Partial Public Class FormMain
       End If
       _NoWkCB = False
     Catch _e As Exception
+      _NoWkCB = False
       _LogOut(_e)
     End Try
   End Sub

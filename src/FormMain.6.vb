@@ -313,18 +313,20 @@ Partial Public Class FormMain
                         bc = Color.FromArgb(255, 255, 192)
                 End Select
                 ' 背景を塗りつぶす
-                e.Graphics.FillRectangle(New SolidBrush(bc), e.Bounds)
+                Using _BcBr As New SolidBrush(bc)
+                    e.Graphics.FillRectangle(_BcBr, e.Bounds)
+                End Using
 
                 ' タブ名を表示する
                 Dim tabName As String = _TC.TabPages(e.Index).Text
                 ' 描画する文字の色
-                Dim brushB As Brush = New SolidBrush(Color.Black)
                 ' 描画する文字列の行間情報などを指定するオブジェクト
-                Dim sf As New StringFormat()
-                ' 描画する範囲をつくる
-                Dim sr As New Rectangle(e.Bounds.X + 3, e.Bounds.Y + 4, e.Bounds.Width, e.Bounds.Height)
-                ' 文字列の描画
-                e.Graphics.DrawString(tabName, e.Font, brushB, sr, sf)
+                Using brushB As Brush = New SolidBrush(Color.Black), sf As New StringFormat()
+                    ' 描画する範囲をつくる
+                    Dim sr As New Rectangle(e.Bounds.X + 3, e.Bounds.Y + 4, e.Bounds.Width, e.Bounds.Height)
+                    ' 文字列の描画
+                    e.Graphics.DrawString(tabName, e.Font, brushB, sr, sf)
+                End Using
             Catch ex As Exception
                 _LogOut(ex)
             End Try

@@ -314,9 +314,10 @@ Partial Public Class FormMain
         Try
             ' The files are written with relative names, so they land in the current working
             ' directory. A later call with the same number overwrites them.
-            Dim _Img As New Bitmap(_PB2.Width, _PB2.Height)
-            _PB2.DrawToBitmap(_Img, New Rectangle(0, 0, _PB2.Width, _PB2.Height))
-            _Img.Save("PB2Img" + _num.ToString + ".bmp", Imaging.ImageFormat.Bmp)
+            Using _Img As New Bitmap(_PB2.Width, _PB2.Height)
+                _PB2.DrawToBitmap(_Img, New Rectangle(0, 0, _PB2.Width, _PB2.Height))
+                _Img.Save("PB2Img" + _num.ToString + ".bmp", Imaging.ImageFormat.Bmp)
+            End Using
             If _PB2.OzSrcBitmap IsNot Nothing Then
                 _PB2.OzSrcBitmap.Save("PB2Src" + _num.ToString + "BMP.bmp", Imaging.ImageFormat.Bmp)
             End If
@@ -342,8 +343,8 @@ Partial Public Class FormMain
             _CbBx_Src1.SelectedIndex = _SrcIdx1
             Select Case _SrcIdx1
                 Case 3
-                    ' The blank colour restored here for source 3 is overwritten by the
-                    ' colour-type block below when _ColIdx1 is 0 to 2.
+                    ' The blank colour restored here for source 3 stays: the colour-type block
+                    ' below is skipped for it, as the use box would write into the blank's flag.
                     _ChkB_UseColMod1.Checked = _FileAtr1._UseBlnkCol
                     _B_ModCol1.BackColor = _FileAtr1._BlnkCol
                 Case Else
@@ -354,7 +355,7 @@ Partial Public Class FormMain
             _TB_File1.Text = _File1
             _TB_File_Work(_TB_File1)
             _CbBx_ColType1.SelectedIndex = _ColIdx1
-            Select Case _ColIdx1
+            Select Case If(_SrcIdx1 = 3, 3, _ColIdx1)
                 Case 0
                     _ChkB_UseColMod1.Checked = _FileAtr1._UseTransCol
                     _B_ModCol1.BackColor = _FileAtr1._TrnsCol
@@ -392,7 +393,7 @@ Partial Public Class FormMain
             _CbBx_Src2.SelectedIndex = _SrcIdx2
             Select Case _SrcIdx2
                 Case 3
-                    ' As in the first tab: the colour-type block below can replace this blank
+                    ' As in the first tab: the colour-type block below leaves this blank
                     ' colour.
                     _ChkB_UseColMod2.Checked = _FileAtr2._UseBlnkCol
                     _B_ModCol2.BackColor = _FileAtr2._BlnkCol
@@ -403,7 +404,7 @@ Partial Public Class FormMain
             _TB_File2.Text = _File2
             _TB_File_Work(_TB_File2)
             _CbBx_ColType2.SelectedIndex = _ColIdx2
-            Select Case _ColIdx2
+            Select Case If(_SrcIdx2 = 3, 3, _ColIdx2)
                 Case 0
                     _ChkB_UseColMod2.Checked = _FileAtr2._UseTransCol
                     _B_ModCol2.BackColor = _FileAtr2._TrnsCol

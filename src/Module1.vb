@@ -88,14 +88,14 @@ Partial Module Module1
                 Dim h As Integer = rc.bottom - rc.top
                 Dim x As Integer = rc.left
                 Dim y As Integer = rc.top
-                Dim _WinBMP As Bitmap = New Bitmap(w, h)
-                Using _g As Graphics = Graphics.FromImage(_WinBMP)
+                Using _WinBMP As Bitmap = New Bitmap(w, h), _g As Graphics = Graphics.FromImage(_WinBMP)
                     Dim _dc As IntPtr = _g.GetHdc()
                     BitBlt(_dc, 0, 0, _WinBMP.Width, _WinBMP.Height, _hdc, 0, 0, SRCCOPY)
                     _g.ReleaseHdc(_dc)
+                    ' The window's DC is released once copied, before a point outside the window can throw.
+                    ReleaseDC(_hwnd, _hdc)
                     _Clr = _WinBMP.GetPixel(_pos.X - x, _pos.Y - y)
                 End Using
-                ReleaseDC(_hwnd, _hdc)
             End If
         Catch ex As Exception
             _LogOut(ex)
@@ -1339,7 +1339,7 @@ Partial Module Module1
                 Exit Do
             Loop
             Do
-                For x As Integer = _BD.Width - 2 To 0 Step -1
+                For x As Integer = _BD.Width - 1 To 0 Step -1
                     For y As Integer = 0 To _BD.Height - 1
                         If _BMPEx._GetPixelEx(_BD, x, y).GetBrightness <> 0 Then
                             _Right = x
@@ -1350,10 +1350,10 @@ Partial Module Module1
                 Exit Do
             Loop
             _BMPEx._EndAccess(_SrcBMP, _BD)
-            ' If no pixel is lit, every bound stays -1, so _W and _H are 0. New Bitmap(0, 0) then
-            ' throws, the exception is logged and Nothing is returned.
-            Dim _W As Integer = _Right - _Left
-            Dim _H As Integer = _Bottom - _Top
+            ' The bounds are the first and last lit rows and columns, both kept. If no pixel is lit,
+            ' every bound stays -1 and the result is one transparent pixel.
+            Dim _W As Integer = _Right - _Left + 1
+            Dim _H As Integer = _Bottom - _Top + 1
             _DstBMP = New Bitmap(_W, _H)
             Using _g As Graphics = Graphics.FromImage(_DstBMP)
                 _g.Clear(Color.Transparent)
@@ -1441,10 +1441,15 @@ Partial Module Module1
         Debug.WriteLine(_OutEx.ToString)
         ' The log is opened without append, so only the most recent exception is kept. The
         ' relative name resolves against the current working directory, not the startup folder.
-        Dim _sw As New StreamWriter("Err.log", False, System.Text.Encoding.GetEncoding(932))
-        _sw.WriteLine(Now.ToString)
-        _sw.WriteLine(_OutEx.ToString)
-        _sw.Close()
+        ' A log that cannot be written is closed and left, so nothing escapes into the caller's Catch.
+        Try
+            Using _sw As New StreamWriter("Err.log", False, System.Text.Encoding.GetEncoding(932))
+                _sw.WriteLine(Now.ToString)
+                _sw.WriteLine(_OutEx.ToString)
+            End Using
+        Catch ex As Exception
+            Debug.WriteLine(ex.ToString)
+        End Try
 
     End Sub
     ''' <summary>

@@ -72,7 +72,19 @@ Public Class IniTests
                     Assert.Equal(2, ._CbBx_CmbiType.SelectedIndex)
                     Assert.Equal(60D, ._UD_WrtQty.Value)
                     Assert.Equal(_Bnd, .Bounds)
+                    ' A blank source for image 2, its colour in use, as a user sets it.
+                    ._CbBx_Src2.SelectedIndex = 3
+                    ._ChkB_UseColMod2.Checked = True
+                    _FileAtr2._BlnkCol = Color.Blue                 ' as chosen in the colour dialog
+                    _WrtIni()
+                    ._ChkB_UseColMod2.Checked = False
                 End With
+            End Sub)
+        _ReadIni()
+        ' The blank keeps its own use box and colour; the colour type's flag does not replace them.
+        _UI(Sub()
+                Assert.True(_FormMain._ChkB_UseColMod2.Checked AndAlso _FileAtr2._UseBlnkCol, "blank colour in use")
+                Assert.Equal(Color.Blue.ToArgb, _FormMain._B_ModCol2.BackColor.ToArgb)
             End Sub)
     End Sub
 

@@ -163,6 +163,12 @@ Public Class TextTests
                 Dim _Str As Bitmap = _BMPEx._GetStrBMP("fj" & vbCrLf & "あg", 0)
                 Assert.Equal(New Size(_Rct.Width + 1, _Rct.Height + 1), _Str.Size)
                 Assert.Equal(_Count(_Roomy, Function(x, y, c) c.A > 0), _Count(_Str, Function(x, y, c) c.A > 0))
+                ' After that measure, a bitmap that cannot be locked gives no data, not the measured one's.
+                Using _Busy As New Bitmap(4, 4)
+                    Dim _BD As Imaging.BitmapData = _Busy.LockBits(New Rectangle(0, 0, 4, 4), Imaging.ImageLockMode.ReadOnly, _Busy.PixelFormat)
+                    Assert.Null(_BMPEx._BeginAccess(_Busy))
+                    _Busy.UnlockBits(_BD)
+                End Using
             End Sub)
     End Sub
 End Class
