@@ -566,15 +566,17 @@ Partial Public Class FormMain
             ' _NoWkCB stays set while the checkbox and button are synced, so handlers that test it
             ' do nothing meanwhile.
             _NoWkCB = True
-            Dim B As Button, C As ComboBox = DirectCast(sender, ComboBox), F As _StrcFileAtr, Ck As CheckBox
+            Dim B As Button, C As ComboBox = DirectCast(sender, ComboBox), F As _StrcFileAtr, Ck As CheckBox, S As ComboBox
             If C.Name.EndsWith("1") Then
                 _Tgt = 1 : _FileAtr1._ColType = C.SelectedIndex
-                F = _FileAtr1 : Ck = _ChkB_UseColMod1 : B = _B_ModCol1
+                F = _FileAtr1 : Ck = _ChkB_UseColMod1 : B = _B_ModCol1 : S = _CbBx_Src1
             Else
                 _Tgt = 2 : _FileAtr2._ColType = C.SelectedIndex
-                F = _FileAtr2 : Ck = _ChkB_UseColMod2 : B = _B_ModCol2
+                F = _FileAtr2 : Ck = _ChkB_UseColMod2 : B = _B_ModCol2 : S = _CbBx_Src2
             End If
-            Select Case C.SelectedIndex
+            ' With the blank source (3) the box and button show the blank colour's state, which a
+            ' colour type's flag would overwrite through the box, so they are left as they are.
+            Select Case If(S.SelectedIndex = 3, 3, C.SelectedIndex)
                 Case 0
                     ' A change here fires _ChkB_UseColMod_Changed. That handler reads the new
                     ' combo index and writes the same value back to the matching flag.

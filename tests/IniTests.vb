@@ -77,7 +77,7 @@ Public Class IniTests
                     ._ChkB_UseColMod2.Checked = True
                     _FileAtr2._BlnkCol = Color.Blue                 ' as chosen in the colour dialog
                     _WrtIni()
-                    ._ChkB_UseColMod2.Checked = False
+                    ._CbBx_ColType2.SelectedIndex = -1              ' as at a new start
                 End With
             End Sub)
         _ReadIni()
