@@ -123,11 +123,11 @@ Partial Public Class FormMain
                     If StrcFile._TrimType = _KndTrim.Original Then
                         ' A zero width falls back to 1, because dividing by zero gives Infinity
                         ' and CInt would throw OverflowException.
-                        If StrcFile._OrgSize.Width <> 0 Then
-                            ' Zoom is the drawn width as a percentage of the source width. A
-                            ' 300-pixel drag over a 600-pixel image gives 50, and 333 over 1000
-                            ' gives 33 after CInt rounding.
-                            Zm = CInt(e.SelectedRectangle.Width / StrcFile._OrgSize.Width * 100)
+                        If StrcFile._ClipImg.Width <> 0 Then
+                            ' Zoom is the drawn width as a percentage of the width of the picture
+                            ' as merged, turned. A 300-pixel drag over a 600-pixel image gives 50,
+                            ' and 333 over 1000 gives 33 after CInt rounding.
+                            Zm = CInt(e.SelectedRectangle.Width / StrcFile._ClipImg.Width * 100)
                         Else
                             Zm = 1
                         End If
@@ -153,6 +153,9 @@ Partial Public Class FormMain
                         Zm = 1
                     End If
                 End If
+                ' The zoom boxes of all three layers hold 10 to 1000; a zoom outside that takes the
+                ' nearest end, as the box would show it.
+                Zm = CInt(Math.Min(Math.Max(Zm, _UD_Zoom1.Minimum), _UD_Zoom1.Maximum))
                 ' X and Y are the box's place less the point where the layer's 0, 0 lies on the output.
                 Dim x As Integer = e.SelectedRectangle.X - _MrgOrg(Pr - 1).X
                 Dim y As Integer = e.SelectedRectangle.Y - _MrgOrg(Pr - 1).Y

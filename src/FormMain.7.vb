@@ -189,6 +189,10 @@ Partial Public Class FormMain
             _UD_LocY.Value = 0
             _UD_Zoom.Value = 100
             _UD_Opa.Value = 100
+            ' The Leave handlers compare with Tag, so the Tags take the reset values too.
+            For Each _UD As OzUD.OzUD In {_UD_RotDeg, _UD_X1, _UD_Y1, _UD_W1, _UD_H1, _UD_InDia, _UD_RotClip, _UD_LocX, _UD_LocY, _UD_Zoom, _UD_Opa}
+                _UD.Tag = _UD.Value
+            Next
             _NoWkFile = False
             _MakePoly(_Tgt)
             _MakTB4()
@@ -208,14 +212,16 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub _MakTB4()
         Try
-            ' Nothing is built unless both inputs are real file names, not blank, "#" or "*". An
-            ' output name must not already exist, and format index 4 is skipped.
+            ' Nothing is built unless both inputs are real file names, not blank, "#", "*" or "%".
+            ' An output name must not already exist, and format index 4 is skipped.
             If _TB_File1.Text = "" OrElse
             _TB_File1.Text = "#" OrElse
             _TB_File1.Text = "*" OrElse
+            _TB_File1.Text = "%" OrElse
             _TB_File2.Text = "" OrElse
             _TB_File2.Text = "#" OrElse
             _TB_File2.Text = "*" OrElse
+            _TB_File2.Text = "%" OrElse
             _TB_File4.Text <> "" OrElse
             _CbBx_OutFmt.SelectedIndex = 4 Then
                 Exit Sub
@@ -340,7 +346,9 @@ Partial Public Class FormMain
             ' The saved name counts as the one already loaded, so _TB_File_Work does not reset
             ' the restored settings as it does for a newly picked file.
             _PrvFile1 = _File1
-            _CbBx_Src1.SelectedIndex = _SrcIdx1
+            ' The source's placeholder ("*", "#", "%") is not taken as a new file: the saved name
+            ' follows.
+            _NoWkTB = True : _CbBx_Src1.SelectedIndex = _SrcIdx1 : _NoWkTB = False
             Select Case _SrcIdx1
                 Case 3
                     ' The blank colour restored here for source 3 stays: the colour-type block
@@ -390,7 +398,7 @@ Partial Public Class FormMain
 
             '------------------------------------------------ タブ②
             _PrvFile2 = _File2
-            _CbBx_Src2.SelectedIndex = _SrcIdx2
+            _NoWkTB = True : _CbBx_Src2.SelectedIndex = _SrcIdx2 : _NoWkTB = False
             Select Case _SrcIdx2
                 Case 3
                     ' As in the first tab: the colour-type block below leaves this blank

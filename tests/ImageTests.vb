@@ -49,6 +49,14 @@ Public Class ImageTests
         Assert.True(_UI(Function() _FormMain._PB2.Visible AndAlso Not _FormMain._PB1.Visible))
         Assert.Equal(2, _UI(Function() _FormMain._FileLV.Items.Count))
         Assert.Equal("typed.png typed2.png", _UI(Function() _FormMain._FileLV.Items(0).Text & " " & _FormMain._FileLV.Items(1).Text))
+        ' A new picture resets the boxes: the value the old one had, typed again and left, is taken.
+        _UI(Sub()
+                Dim _Leave As Reflection.MethodInfo = GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                _FormMain._UD_Zoom1.Value = 50 : _Leave.Invoke(_FormMain._UD_Zoom1, {EventArgs.Empty})
+                _FormMain._TB_File1.Text = _Fn
+                _FormMain._UD_Zoom1.Value = 50 : _Leave.Invoke(_FormMain._UD_Zoom1, {EventArgs.Empty})
+            End Sub)
+        Assert.Equal(50, _UI(Function() _FileAtr1._Zoom))
     End Sub
 
     <Fact>
@@ -70,6 +78,12 @@ Public Class ImageTests
             End Sub)
         Assert.Equal(_UI(Function() _FormMain._PB1.Size), _UI(Function() _FormMain._PB1.OzSrcBitmap.Size))
         Assert.Equal(Color.Blue.ToArgb, _Px(3, 3).ToArgb)
+        ' With a blank first picture no output name is made from the second.
+        _UI(Sub()
+                _FormMain._TB_File4.Text = ""
+                _FormMain._TB_File2.Text = _Fn
+            End Sub)
+        Assert.Equal("", _UI(Function() _FormMain._TB_File4.Text))
     End Sub
 
     <Fact>

@@ -13,10 +13,12 @@ Public Class IniTests
         Dim _F1 As String = _Pic("ini1.png"), _F2 As String = _Pic("ini2.png"), _F3 As String = _Pic("ini3.png")
         Dim _Out As String = Path.Combine(_Dir, "ini-out.png")
         Dim _Bnd As New Rectangle(60, 70, 1000, 700)
-        ' ファイル sources, so that the use boxes set the colour flags and not the blank's.
+        ' ファイル sources, so that the use boxes set the colour flags and not the blank's; image 1's
+        ' file typed while スクリーン is chosen.
         _Reset()
         _UI(Sub()
                 With _FormMain
+                    ._CbBx_Src1.SelectedIndex = 2
                     ._TB_File1.Text = _F1
                     ._CbBx_ColType1.SelectedIndex = 0
                     ._ChkB_UseColMod1.Checked = True
@@ -40,7 +42,7 @@ Public Class IniTests
                     .Bounds = _Bnd
                     _WrtIni()
                     ' As at a new start: other pictures in other states, no output name.
-                    ._TB_File1.Text = _F3 : ._CbBx_ColType1.SelectedIndex = 1
+                    ._TB_File1.Text = _F3 : ._CbBx_ColType1.SelectedIndex = 1 : ._CbBx_Src1.SelectedIndex = 0
                     ._TB_File2.Text = _F3
                     ._TB_File4.Text = ""
                     ._ChkB_TxtBold.Checked = False

@@ -93,6 +93,7 @@ Public Class MergeTests
     Public Sub ABoxDrawnOnTheOutputPictureMovesAndZoomsTheLayer()
         _Set(0)
         _UI(Sub()
+                _FileAtr2._OrgSize = New Size(50, 20)           ' image 2 turned right: 50x20 before
                 _FormMain._TC.SelectedIndex = 3
                 _FormMain._ChkB_Move2.Checked = True
             End Sub)
@@ -110,6 +111,14 @@ Public Class MergeTests
         Assert.Equal(Color.Blue.ToArgb, _Px(19, 29))
         Assert.Equal(Color.Red.ToArgb, _Px(20, 29))
         Assert.Equal(Color.Red.ToArgb, _Px(9, 5))
+        ' a box of 1 pixel: 5 %, below the zoom box's 10, so the layer and the box take 10
+        _UI(Sub() _FormMain._ChkB_Move2.Checked = True)
+        _Mouse("Down", New Point(10, 5))
+        Threading.Thread.Sleep(1300)
+        _Mouse("Move", New Point(11, 6))
+        _Mouse("Up", New Point(11, 6))
+        Assert.Equal(10, _UI(Function() _FileAtr2._Zoom))
+        Assert.Equal(10, _UI(Function() CInt(_FormMain._UD_Zoom2.Value)))
     End Sub
 
     <Fact>
