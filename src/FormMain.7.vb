@@ -375,7 +375,9 @@ Partial Public Class FormMain
                     _B_ModCol1.BackColor = _FileAtr1._MonoCol
             End Select
 
-            _CbBx_ClipType1.SelectedIndex = _ClpIdx1
+            ' A mask removed from the Mask folder since the save leaves its index past the list:
+            ' the picture is then not clipped.
+            _CbBx_ClipType1.SelectedIndex = If(_ClpIdx1 < _CbBx_ClipType1.Items.Count, _ClpIdx1, 0)
             ' Each value is applied through _UD_Work straight after it is set.
             _UD_X1.Value = _TrimBnd1.X
             _UD_Work(_UD_X1)
@@ -423,7 +425,7 @@ Partial Public Class FormMain
                     _ChkB_UseColMod2.Checked = _FileAtr2._UseMonoCol
                     _B_ModCol2.BackColor = _FileAtr2._MonoCol
             End Select
-            _CbBx_ClipType2.SelectedIndex = _ClpIdx2
+            _CbBx_ClipType2.SelectedIndex = If(_ClpIdx2 < _CbBx_ClipType2.Items.Count, _ClpIdx2, 0)
             _UD_X2.Value = _TrimBnd2.X
             _UD_Work(_UD_X2)
             _UD_Y2.Value = _TrimBnd2.Y
@@ -456,7 +458,8 @@ Partial Public Class FormMain
             _UD_Txt_Work(_UD_FontSize)
             _UD_RotDeg3.Value = _RotDegT
             _UD_Txt_Work(_UD_RotDeg3)
-            _CbBx_Font.SelectedIndex = _RqFontIdx
+            ' A font no longer installed can leave the index past the list: no font is chosen then.
+            _CbBx_Font.SelectedIndex = If(_RqFontIdx < _CbBx_Font.Items.Count, _RqFontIdx, -1)
             _ChkB_TxtBold.Checked = _RqBold
             _ChkB_TxtShadow.Checked = _RqShadow
             _ChkB_TxtVirt.Checked = _RqVirt

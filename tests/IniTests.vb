@@ -91,7 +91,7 @@ Public Class IniTests
     End Sub
 
     <Fact>
-    Public Sub AnOutputWiderThanItsSizeBoxStillRestores()
+    Public Sub SavedValuesPastTheControlsStillRestore()
         _UI(Sub()
                 _FileAtr1._FileName = Path.Combine(_Dir, "big1.png") : _FileAtr1._ClipImg = New Bitmap(6000, 10)
                 _FileAtr2._FileName = Path.Combine(_Dir, "big2.png") : _FileAtr2._ClipImg = New Bitmap(6000, 10)
@@ -104,6 +104,10 @@ Public Class IniTests
                 _WrtIni()
                 _FormMain._StsMsg.Text = ""
             End Sub)
+        ' A mask and a font gone since the save: their indexes lie past the lists.
+        Dim _Ini As String = Path.Combine(_Dir, "WelmeLio.txt"), _Enc As Text.Encoding = Text.Encoding.GetEncoding(932)
+        Dim _Txt As String = Text.RegularExpressions.Regex.Replace(File.ReadAllText(_Ini, _Enc), "(?m)^TrimType2=.*$", "TrimType2=99")
+        File.WriteAllText(_Ini, Text.RegularExpressions.Regex.Replace(_Txt, "(?m)^Font=.*$", "Font=99999"), _Enc)
         _ReadIni()
         Assert.Equal("初期化終了", _UI(Function() _FormMain._StsMsg.Text))
     End Sub
