@@ -19,7 +19,7 @@ Partial Module Module1
     Public Const CREATE_ALWAYS As Integer = 2
     Public Const OPEN_EXISTING As Integer = 3
     Public Const OPEN_ALWAYS As Integer = 4
-    Public Const TRUNCATE_EXSTING As Integer = 5
+    Public Const TRUNCATE_EXISTING As Integer = 5
     Public Const FILE_ATTRIBUTE_ARCHIVE As Integer = &H20
     Public Const FILE_ATTRIBUTE_HIDDEN As Integer = &H2
     Public Const FILE_ATTRIBUTE_NORMAL As Integer = &H80
@@ -34,10 +34,10 @@ Partial Module Module1
     Public Const FILE_FLAG_NO_BUFFERING As Integer = &H20000000
     Public Const FILE_FLAG_RANDOM_ACCESS As Integer = &H10000000
     Public Const FILE_FLAG_SEQUENTIAL_SCAN As Integer = &H8000000
-    Public Const FILE_FLAG_DELETE_ON As Integer = &H4000000
+    Public Const FILE_FLAG_DELETE_ON_CLOSE As Integer = &H4000000
     Public Const FILE_FLAG_POSIX_SEMANTICS As Integer = &H1000000
     Public Const FILE_FLAG_OPEN_REPARSE_POINT As Integer = &H200000
-    Public Const FILE_FLAG_OPEN_NO_ As Integer = &H100000
+    Public Const FILE_FLAG_OPEN_NO_RECALL As Integer = &H100000
     Public Const PAGE_READONLY As Integer = 2
     Public Const PAGE_READWRITE As Integer = 4
     Public Const PAGE_WRITECOPY As Integer = 8
