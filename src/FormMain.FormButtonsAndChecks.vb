@@ -123,25 +123,25 @@ Partial Public Class FormMain
     Private Sub _B_ModCol_Click(sender As Object, e As System.EventArgs) Handles _B_ModCol1.Click, _B_ModCol2.Click
         Try
             Dim B As Button = DirectCast(sender, Button)
-            Dim cb As ComboBox, cb2 As ComboBox, F As _StrcFileAtr
+            Dim cbSrc As ComboBox, cbCol As ComboBox, F As _StrcFileAtr
             ' The suffix "1" in the button name selects image 1; any other name selects image 2.
             If B.Name.EndsWith("1") Then
                 _Tgt = 1
                 F = _FileAtr1
-                cb = _CbBx_Src1
-                cb2 = _CbBx_ColType1
+                cbSrc = _CbBx_Src1
+                cbCol = _CbBx_ColType1
             Else
                 _Tgt = 2
                 F = _FileAtr2
-                cb = _CbBx_Src2
-                cb2 = _CbBx_ColType2
+                cbSrc = _CbBx_Src2
+                cbCol = _CbBx_ColType2
             End If
             Dim iCol As Color
             ' Source type 3 edits the background colour regardless of the colour type.
-            If cb.SelectedIndex = 3 Then
+            If cbSrc.SelectedIndex = 3 Then
                 iCol = F._BlnkCol
             Else
-                Select Case cb2.SelectedIndex
+                Select Case cbCol.SelectedIndex
                     Case 0
                         ' Transparency uses no dialog. The next click on the image picks the
                         ' colour, so this exits before F is stored.
@@ -165,12 +165,12 @@ Partial Public Class FormMain
                     B.ForeColor = Color.Black
                 End If
             End If
-            If cb.SelectedIndex = 3 Then
+            If cbSrc.SelectedIndex = 3 Then
                 F._BlnkCol = iCol
             Else
                 ' The offset maps colour type 1 to case 0 and type 2 to case 1. Type 0 never gets
                 ' here because it exited above.
-                Select Case cb2.SelectedIndex - 1
+                Select Case cbCol.SelectedIndex - 1
                     Case 0
                         F._GrySclCol = iCol
                     Case 1

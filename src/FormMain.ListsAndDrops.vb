@@ -280,7 +280,7 @@ Partial Public Class FormMain
   '
   Private Sub _FileLV_Completed(ByVal sender As Object, ByVal e As OzMakeListViewCompletedEventArgs) _
       Handles _FileLV.OzMakeListViewCompleted
-    Dim _Sa As Integer
+    Dim _Idx As Integer
     Try
       _Files = e.AllFiles            ' OzTNLV に登録されているファイル一覧を取得
       _LVMaked = True                ' LV作成完了
@@ -289,13 +289,13 @@ Partial Public Class FormMain
       If _Files IsNot Nothing AndAlso _
          _SelFile <> "" AndAlso _
          Array.IndexOf(_Files, _SelFile) > -1 Then
-        _Sa = Array.IndexOf(_Files, _SelFile)
+        _Idx = Array.IndexOf(_Files, _SelFile)
         ' The completion event may arrive off the UI thread, so the selection is marshalled with
         ' Invoke.
         If InvokeRequired Then
-          Invoke(New _DlgInt(AddressOf _SelFileLV), _Sa)      ' デリゲート
+          Invoke(New _DlgInt(AddressOf _SelFileLV), _Idx)     ' デリゲート
         Else
-          _SelFileLV(_Sa)
+          _SelFileLV(_Idx)
         End If
       End If
     Catch _e As Exception
@@ -462,7 +462,7 @@ Partial Public Class FormMain
   Private Sub _PB_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) _
       Handles _PB1.MouseDown, _
               _PB2.MouseDown
-    Dim _Col1, _Col2 As Color
+    Dim _ForeCol, _TrnsCol As Color
     Dim _TgtPB As OzPB
     Dim _Fn As String
     Dim _Atr As _StrcFileAtr
@@ -477,36 +477,36 @@ Partial Public Class FormMain
       Else
         _Tgt = 2
       End If
-      _Col2 = _GetColor()                    ' 透過色取得
+      _TrnsCol = _GetColor()                 ' 透過色取得
       ' The label colour contrasts with the picked colour, so a colour with brightness below 0.5
       ' gets white text.
-      If _Col2.GetBrightness < 0.5 Then      ' 反対色
-        _Col1 = Color.White
+      If _TrnsCol.GetBrightness < 0.5 Then   ' 反対色
+        _ForeCol = Color.White
       Else
-        _Col1 = Color.Black
+        _ForeCol = Color.Black
       End If
       If _Tgt = 1 Then
         ' 1
         '
         _Atr = _FileAtr1
         _Fn = _FileAtr1._FileName
-        _FileAtr1._TrnsCol = _Col2
+        _FileAtr1._TrnsCol = _TrnsCol
         _FileAtr1._UseTransCol = True
         ' The use box shows the flag, as after a change of colour type, so that clearing the box
         ' or a new picture clears the flag.
         _ChkB_UseColMod1.Checked = True
-        _B_ModCol1.BackColor = _Col2
-        _B_ModCol1.ForeColor = _Col1
+        _B_ModCol1.BackColor = _TrnsCol
+        _B_ModCol1.ForeColor = _ForeCol
       ElseIf _Tgt = 2 Then
         ' 2
         '
         _Atr = _FileAtr2
         _Fn = _FileAtr2._FileName
-        _FileAtr2._TrnsCol = _Col2
+        _FileAtr2._TrnsCol = _TrnsCol
         _FileAtr2._UseTransCol = True
         _ChkB_UseColMod2.Checked = True
-        _B_ModCol2.BackColor = _Col2
-        _B_ModCol2.ForeColor = _Col1
+        _B_ModCol2.BackColor = _TrnsCol
+        _B_ModCol2.ForeColor = _ForeCol
       End If
       ' Pick mode ends after a single capture, so each pick needs the mode to be set again.
       _InColPick = False       ' END: 透過色取得

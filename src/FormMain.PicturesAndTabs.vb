@@ -462,8 +462,8 @@ Partial Public Class FormMain
         Private Sub _MakeFntList()
             Try
                 ' フォントの一覧を取得する
-                Dim fcoll2 As New System.Drawing.Text.InstalledFontCollection
-                Dim fontFamilies As FontFamily() = fcoll2.Families
+                Dim fcoll As New System.Drawing.Text.InstalledFontCollection
+                Dim fontFamilies As FontFamily() = fcoll.Families
                 Dim fontFamily As FontFamily
                 For Each fontFamily In fontFamilies
                     ' 標準のフォントがあるか調べる

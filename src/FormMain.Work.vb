@@ -25,10 +25,10 @@ Partial Public Class FormMain
             Dim _ChkB_KeepAsp As CheckBox = Nothing
             Dim _ChkB_UseColMod As CheckBox = Nothing
             Dim _UD_RotDeg As OzUD.OzUD = Nothing
-            Dim _UD_X1 As OzUD.OzUD = Nothing
-            Dim _UD_Y1 As OzUD.OzUD = Nothing
-            Dim _UD_W1 As OzUD.OzUD = Nothing
-            Dim _UD_H1 As OzUD.OzUD = Nothing
+            Dim _UD_X As OzUD.OzUD = Nothing
+            Dim _UD_Y As OzUD.OzUD = Nothing
+            Dim _UD_W As OzUD.OzUD = Nothing
+            Dim _UD_H As OzUD.OzUD = Nothing
             Dim _UD_InDia As OzUD.OzUD = Nothing
             Dim _UD_RotClip As OzUD.OzUD = Nothing
             Dim _UD_LocX As OzUD.OzUD = Nothing
@@ -61,10 +61,10 @@ Partial Public Class FormMain
                 _ChkB_UseColMod = _ChkB_UseColMod1
                 _ChkB_KeepAsp = _ChkB_KeepAsp1
                 _UD_RotDeg = _UD_RotDeg1
-                _UD_X1 = Me._UD_X1
-                _UD_Y1 = Me._UD_Y1
-                _UD_W1 = Me._UD_W1
-                _UD_H1 = Me._UD_H1
+                _UD_X = _UD_X1
+                _UD_Y = _UD_Y1
+                _UD_W = _UD_W1
+                _UD_H = _UD_H1
                 _UD_InDia = _UD_InDia1
                 _UD_RotClip = _UD_RotClip1
                 _UD_LocX = _UD_LocX1
@@ -87,10 +87,10 @@ Partial Public Class FormMain
                 _ChkB_UseColMod = _ChkB_UseColMod2
                 _ChkB_KeepAsp = _ChkB_KeepAsp2
                 _UD_RotDeg = _UD_RotDeg2
-                _UD_X1 = _UD_X2
-                _UD_Y1 = _UD_Y2
-                _UD_W1 = _UD_W2
-                _UD_H1 = _UD_H2
+                _UD_X = _UD_X2
+                _UD_Y = _UD_Y2
+                _UD_W = _UD_W2
+                _UD_H = _UD_H2
                 _UD_InDia = _UD_InDia2
                 _UD_RotClip = _UD_RotClip2
                 _UD_LocX = _UD_LocX2
@@ -178,10 +178,10 @@ Partial Public Class FormMain
             _ChkB_KeepAsp.Checked = False
             _UD_RotDeg.Value = 0
             _UD_RotDeg.Enabled = False
-            _UD_X1.Value = 0
-            _UD_Y1.Value = 0
-            _UD_W1.Value = 0
-            _UD_H1.Value = 0
+            _UD_X.Value = 0
+            _UD_Y.Value = 0
+            _UD_W.Value = 0
+            _UD_H.Value = 0
             _UD_InDia.Value = 50
             _UD_InDia.Enabled = False
             _UD_RotClip.Value = 0
@@ -190,7 +190,7 @@ Partial Public Class FormMain
             _UD_Zoom.Value = 100
             _UD_Opa.Value = 100
             ' The Leave handlers compare with Tag, so the Tags take the reset values too.
-            For Each _UD As OzUD.OzUD In {_UD_RotDeg, _UD_X1, _UD_Y1, _UD_W1, _UD_H1, _UD_InDia, _UD_RotClip, _UD_LocX, _UD_LocY, _UD_Zoom, _UD_Opa}
+            For Each _UD As OzUD.OzUD In {_UD_RotDeg, _UD_X, _UD_Y, _UD_W, _UD_H, _UD_InDia, _UD_RotClip, _UD_LocX, _UD_LocY, _UD_Zoom, _UD_Opa}
                 _UD.Tag = _UD.Value
             Next
             _NoWkFile = False
@@ -205,7 +205,7 @@ Partial Public Class FormMain
     End Sub
 #End Region
 
-#Region "*** メモリストリームキャンバス 接続"
+#Region "*** 出力ファイル名作成"
     ''' <summary>
     ''' Builds a default output name from the two input names. The name lives in the first file's
     ''' folder and takes the extension of the chosen format.

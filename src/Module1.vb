@@ -1628,7 +1628,7 @@ Partial Module Module1
     End Sub
     Public Sub _Wrt()
         Try
-            Dim _FamilyNames As Microsoft.Win32.RegistryKey
+            Dim _DesktopKey As Microsoft.Win32.RegistryKey
             ' Output index mapping: 0 JPEG with quality, 1 BMP, 2 GIF, 3 PNG, 4 clipboard, 5
             ' desktop wallpaper. Any other index does nothing.
             If _FormMain._CbBx_OutFmt.SelectedIndex = 0 Then
@@ -1685,11 +1685,11 @@ Partial Module Module1
                 ' WallpaperStyle "0" with TileWallpaper "0" shows the bitmap centred and not
                 ' tiled. The values are written before the wallpaper call so that it picks them
                 ' up.
-                _FamilyNames = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True)
-                If _FamilyNames Is Nothing = False Then
-                    _FamilyNames.SetValue("Wallpaperstyle", "0")
-                    _FamilyNames.SetValue("TileWallpaper", "0")
-                    _FamilyNames.Close()
+                _DesktopKey = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True)
+                If _DesktopKey Is Nothing = False Then
+                    _DesktopKey.SetValue("Wallpaperstyle", "0")
+                    _DesktopKey.SetValue("TileWallpaper", "0")
+                    _DesktopKey.Close()
                 End If
                 ' The path is marshalled as an ANSI string, so the startup folder must be
                 ' representable in the system code page.
