@@ -63,7 +63,6 @@ Partial Public Class FormMain
   '
   Private Sub _CbBx_OutFmt_Changed(ByVal sender As Object, ByVal e As EventArgs) _
       Handles _CbBx_OutFmt.SelectedIndexChanged
-    Dim _Sa As Integer
     Try
       _RqOutFmt = _CbBx_OutFmt.SelectedIndex
       ' With _NoWkCB set, the TextChanged raised by rewriting _TB_File4 returns early instead of
@@ -78,12 +77,6 @@ Partial Public Class FormMain
       '
       If _RqOutFmt < 4 AndAlso _
          _TB_File4.Text <> "" Then
-        _Sa = 1
-      Else
-        _Sa = 0
-      End If
-      ' _Sa is an Integer used as a flag, and any nonzero value counts as True.
-      If _Sa Then
         _TB_File4.Text = Path.GetDirectoryName(_TB_File4.Text) & Path.DirectorySeparatorChar & _
                          Path.GetFileNameWithoutExtension(_TB_File4.Text)
         Select Case _RqOutFmt
@@ -464,11 +457,9 @@ Partial Public Class FormMain
               _PB2.MouseDown
     Dim _ForeCol, _TrnsCol As Color
     Dim _TgtPB As OzPB
-    Dim _Fn As String
     Dim _Atr As _StrcFileAtr
     Try
       _TgtPB = DirectCast(sender, OzPB)
-      _Fn = ""
       _Atr = Nothing
       ' Clicks on the pictures do nothing outside colour pick mode.
       If Not _InColPick Then Return
@@ -489,7 +480,6 @@ Partial Public Class FormMain
         ' 1
         '
         _Atr = _FileAtr1
-        _Fn = _FileAtr1._FileName
         _FileAtr1._TrnsCol = _TrnsCol
         _FileAtr1._UseTransCol = True
         ' The use box shows the flag, as after a change of colour type, so that clearing the box
@@ -501,7 +491,6 @@ Partial Public Class FormMain
         ' 2
         '
         _Atr = _FileAtr2
-        _Fn = _FileAtr2._FileName
         _FileAtr2._TrnsCol = _TrnsCol
         _FileAtr2._UseTransCol = True
         _ChkB_UseColMod2.Checked = True

@@ -216,7 +216,6 @@ Partial Public Class FormMain
 
         Private Sub _PB_File_Changed(sender As Object, e As OzImageFileChangedEventArgs) Handles _PB1.OzImageFileChanged, _PB2.OzImageFileChanged, _PB3.OzImageFileChanged
             Try
-                Dim PB As OzPB = CType(sender, OzPB)
             Catch ex As Exception
                 _LogOut(ex)
             End Try
@@ -341,8 +340,8 @@ Partial Public Class FormMain
                 Dim ud As OzUD.OzUD = CType(sender, OzUD.OzUD)
                 ' Tag holds the previous value, and work runs only when the value differs. An
                 ' empty Tag converts to 0 with CDec.
-                If CDec(CType(ud, Control).Tag) <> ud.Value Then
-                    _UD_Work(CType(sender, OzUD.OzUD))
+                If CDec(ud.Tag) <> ud.Value Then
+                    _UD_Work(ud)
                 End If
             Catch ex As Exception
                 _LogOut(ex)
@@ -408,7 +407,6 @@ Partial Public Class FormMain
                 Dim cp As Boolean
                 Dim StrcFA As _StrcFileAtr
                 Dim OPB As OzPB
-                Dim P As Pen = New Pen(Color.Red, 3)
                 Do
                     ' Cancellation is checked only between passes over the queue.
                     If _BGW_PB.CancellationPending Then

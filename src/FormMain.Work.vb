@@ -100,8 +100,6 @@ Partial Public Class FormMain
             ElseIf _Tgt = 4 Then
                 ' For the output box only the name is copied into _File4; no per-image setting is
                 ' touched.
-                _TB = _TB_File4
-                _StcWk = New _StrcFileAtr
                 _File4 = _TB_File4.Text
                 Exit Sub
             Else
@@ -593,7 +591,6 @@ Partial Public Class FormMain
                 Dim _ChkB As CheckBox = DirectCast(_Ctrl, CheckBox)
                 _ChkB.Checked = CBool(_Value)
             ElseIf TypeOf _Ctrl Is System.Windows.Forms.ProgressBar Then
-                Dim _PrgB As System.Windows.Forms.ProgressBar = DirectCast(_Ctrl, System.Windows.Forms.ProgressBar)
                 ' Whatever ProgressBar is passed in, the value is written to _Prg. The status
                 ' strip is refreshed so the bar repaints at once.
                 _Prg.Value = CInt(_Value)

@@ -1112,9 +1112,7 @@ Partial Module Module1
                 If _BMP Is Nothing = False Then
                     _BMP.Dispose()
                 End If
-                Dim w As Integer = _PB.Width
-                Dim h As Integer = _PB.Height
-                _BMP = New Bitmap(w, h)
+                _BMP = New Bitmap(_PB.Width, _PB.Height)
                 ' Target 3 has no source picture, so it skips the image pipeline and goes straight
                 ' to the merge.
                 If _Tgt < 3 Then
@@ -1146,7 +1144,6 @@ Partial Module Module1
                     ' When trimming is on, the clipped image is kept for the merge. The clip
                     ' outline is drawn onto the rotated preview at the top-left of _RotClipRect.
                     If _StrcFile._TrimType > 0 Then
-                        Dim _NewPen As New Pen(Color.Red, 3)
                         _StrcFile._ClipImg = _RotClipBMP
                         If _StrcFile._ClipLineImg Is Nothing = False Then
                             Using _dg As Graphics = Graphics.FromImage(_RotBMP)
@@ -1639,12 +1636,10 @@ Partial Module Module1
             Convert.ToInt32(_FormMain._UD_WrtQty.Value)) 'quality=[0-100] 100 is the best
                 Dim _Codecs As ImageCodecInfo() = ImageCodecInfo.GetImageEncoders
                 Dim _Code As ImageCodecInfo
-                Dim _Codec As ImageCodecInfo
                 ' Saves with the first encoder whose MIME type is JPEG, then leaves the loop.
                 For Each _Code In _Codecs
                     If _Code.MimeType = "image/jpeg" Then
-                        _Codec = _Code
-                        _OutBMP.Save(_FormMain._TB_File4.Text, _Codec, _encParams)
+                        _OutBMP.Save(_FormMain._TB_File4.Text, _Code, _encParams)
                         Exit For
                     End If
                 Next
