@@ -171,7 +171,7 @@ Partial Public Class FormMain
             _B_ModCol.BackColor = Color.Black
             _CbBx_ColType.SelectedIndex = 0
             _CbBx_Rot.SelectedIndex = 0
-            _CbBx_ClipType.SelectedIndex = 0
+            _CbBx_ClipType.SelectedIndex = _KndTrim.Original
             _ChkB_UseColMod.Checked = False
             _ChkB_KeepAsp.Checked = False
             _UD_RotDeg.Value = 0
@@ -283,7 +283,7 @@ Partial Public Class FormMain
                 ' Trim type 0 sizes from the whole picture; any other type sizes from the clip
                 ' rectangle. Zoom is a percentage. A width of 640 at zoom 150 gives 960. A width
                 ' of 25 at zoom 50 gives 12.5, which CInt rounds to 12.
-                If _FileAtr1._TrimType = 0 Then
+                If _FileAtr1._TrimType = _KndTrim.Original Then
                     _TB_DspMrg1.Text = "W：" & _
                     CInt(_FileAtr1._OrgSize.Width * _FileAtr1._Zoom / 100).ToString & "×H：" & _
                     CInt(_FileAtr1._OrgSize.Height * _FileAtr1._Zoom / 100).ToString
@@ -293,7 +293,7 @@ Partial Public Class FormMain
                         CInt(_FileAtr1._ClipRect.Height * _FileAtr1._Zoom / 100).ToString
                 End If
             ElseIf _Tgt = 2 Then
-                If _FileAtr2._TrimType = 0 Then
+                If _FileAtr2._TrimType = _KndTrim.Original Then
                     _TB_DspMrg2.Text = "W：" & _
                     CInt(_FileAtr2._OrgSize.Width * _FileAtr2._Zoom / 100).ToString & "×H：" & _
                     CInt(_FileAtr2._OrgSize.Height * _FileAtr2._Zoom / 100).ToString
@@ -375,7 +375,7 @@ Partial Public Class FormMain
 
             ' A mask removed from the Mask folder since the save leaves its index past the list:
             ' the picture is then not clipped.
-            _CbBx_ClipType1.SelectedIndex = If(_ClpIdx1 < _CbBx_ClipType1.Items.Count, _ClpIdx1, 0)
+            _CbBx_ClipType1.SelectedIndex = If(_ClpIdx1 < _CbBx_ClipType1.Items.Count, _ClpIdx1, _KndTrim.Original)
             ' Each value is applied through _UD_Work straight after it is set.
             _UD_X1.Value = _TrimBnd1.X
             _UD_Work(_UD_X1)
@@ -423,7 +423,7 @@ Partial Public Class FormMain
                     _ChkB_UseColMod2.Checked = _FileAtr2._UseMonoCol
                     _B_ModCol2.BackColor = _FileAtr2._MonoCol
             End Select
-            _CbBx_ClipType2.SelectedIndex = If(_ClpIdx2 < _CbBx_ClipType2.Items.Count, _ClpIdx2, 0)
+            _CbBx_ClipType2.SelectedIndex = If(_ClpIdx2 < _CbBx_ClipType2.Items.Count, _ClpIdx2, _KndTrim.Original)
             _UD_X2.Value = _TrimBnd2.X
             _UD_Work(_UD_X2)
             _UD_Y2.Value = _TrimBnd2.Y

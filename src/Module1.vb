@@ -1143,7 +1143,7 @@ Partial Module Module1
                     End If
                     ' When trimming is on, the clipped image is kept for the merge. The clip
                     ' outline is drawn onto the rotated preview at the top-left of _RotClipRect.
-                    If _StrcFile._TrimType > 0 Then
+                    If _StrcFile._TrimType > _KndTrim.Original Then
                         _StrcFile._ClipImg = _RotClipBMP
                         If _StrcFile._ClipLineImg Is Nothing = False Then
                             Using _dg As Graphics = Graphics.FromImage(_RotBMP)
@@ -1152,7 +1152,7 @@ Partial Module Module1
                         End If
                     End If
                     _PB.OzSrcBitmap = _RotBMP
-                    If _StrcFile._TrimType > 0 AndAlso
+                    If _StrcFile._TrimType > _KndTrim.Original AndAlso
                             _InCodePB = False Then
                         _PB.OzSelectedRectangle = _StrcFile._ClipRect
                     End If
