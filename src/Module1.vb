@@ -331,8 +331,7 @@ Partial Module Module1
     Public Sub _RemoveWallpaper()
 
         Try
-            ' A null-character path clears the wallpaper. Adding the two flags gives the same
-            ' value as Or (1 + 2 = 3) because they are distinct bits.
+            ' A null-character path clears the wallpaper.
             SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, vbNullChar, SPIF_UPDATEINIFILE + SPIF_SENDWININICHANGE)
         Catch ex As Exception
             _LogOut(ex)
