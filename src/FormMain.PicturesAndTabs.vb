@@ -2,7 +2,7 @@ Imports System.IO
 Partial Public Class FormMain
         Inherits System.Windows.Forms.Form
 
-#Region "画像処理関連のコードを記述"
+#Region "画像処理関連"
 #Region "画像の位置サイズ等が変更時"
         ''' <param name="sender">イベントの発生源　OzPBオブジェクト</param>
         ''' <param name="e">イベントの内容　OzSelectedRectangleChangedEventArgs</param>
@@ -291,7 +291,7 @@ Partial Public Class FormMain
         End Sub
 
 #End Region
-#Region "タブコントロールのタブ枠（四角の外枠）と四角の背景を青に指定する処理"
+#Region "タブコントロールのタブの背景をタブごとの色で描く処理"
         ''' <summary>タブコントロールのタブの表示状態を変更（WM_PAINT）</summary>
         Private Sub _TC_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) _
                     Handles _TC.DrawItem
