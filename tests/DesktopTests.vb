@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 7: the desktop jobs (screen source, colour pick, wallpaper) through the stand-in for
+''' The desktop jobs (screen source, colour pick, wallpaper) through the stand-in for
 ''' user32. What the screen shows is read independently with Graphics.CopyFromScreen.
 ''' </summary>
 Public Class DesktopTests

@@ -1,4 +1,4 @@
-''' <summary>Issue 3: images 1 and 2 load, change source, colour, rotation and clip.</summary>
+''' <summary>Images 1 and 2 load, change source, colour, rotation and clip.</summary>
 Public Class ImageTests
     ''' <summary>Writes a 120x80 picture: green left half, white right half, blue 10x10 at the top-left.</summary>
     Private Function _Pic(ByVal _Name As String) As String

@@ -1,4 +1,4 @@
-''' <summary>Issue 6: _ReadIni restores what _WrtIni saved; without WelmeLio.txt the designer's values.</summary>
+''' <summary>_ReadIni restores what _WrtIni saved; without WelmeLio.txt the designer's values.</summary>
 Public Class IniTests
     Private Shared Function _Pic(ByVal _Name As String) As String
         Dim _Fn As String = Path.Combine(_Dir, _Name)

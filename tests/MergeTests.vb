@@ -1,4 +1,4 @@
-''' <summary>Issue 4: merging the layers, moving a layer on the output picture, writing the result.</summary>
+''' <summary>Merging the layers, moving a layer on the output picture, writing the result.</summary>
 Public Class MergeTests
     Private Shared Function _Solid(ByVal _W As Integer, ByVal _H As Integer, ByVal _Col As Color) As Bitmap
         Dim _Bmp As New Bitmap(_W, _H)

@@ -1,4 +1,4 @@
-''' <summary>Issue 2: the program comes up, and the up-downs' context menu works.</summary>
+''' <summary>The program comes up, and the up-downs' context menu works.</summary>
 Public Class StartTests
     <Fact>
     Public Sub FormComesUpWithTabsAndFolders()

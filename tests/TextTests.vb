@@ -1,4 +1,4 @@
-''' <summary>Issue 5: the text layer (_MakeTxt, BitmapEx._GetStrBMPSub, _UD_Txt_Work).</summary>
+''' <summary>The text layer (_MakeTxt, BitmapEx._GetStrBMPSub, _UD_Txt_Work).</summary>
 Public Class TextTests
     ' Text tab open, IPAGothic 40, edge 3, no angle, every style off, red to blue.
     Private Sub _Reset()
