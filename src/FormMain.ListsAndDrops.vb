@@ -7,7 +7,6 @@ Imports OzTNLV
 Imports OzPB
 Imports OzUD
 Imports System.Security
-Imports DW = System.Drawing
 
 Partial Public Class FormMain
   Inherits System.Windows.Forms.Form
@@ -183,7 +182,7 @@ Partial Public Class FormMain
       End If
       ' Each entry is shown in its own face at the combo box's size, and the font and brush are
       ' disposed after every draw.
-      Using _Fo As New DW.Font(_Str, _TgtCB.Font.Size), _
+      Using _Fo As New Font(_Str, _TgtCB.Font.Size), _
             _Br As New SolidBrush(e.ForeColor)
         ' This centres the text vertically. With a bounds height of 20 and a text height of 14,
         ' the offset is 3.
